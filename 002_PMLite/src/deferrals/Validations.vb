@@ -1,0 +1,47 @@
+Namespace deferrals
+''' <summary>
+''' Validation checks that need the company database.
+''' </summary>
+Friend Class Validations
+
+#Region "Custom Validations"
+
+    Friend Shared Function validateCaseNumber(ByVal nCaseNumber As String, ByVal nConnClass As TWO.Connection.Connection) As Boolean
+        ' Fails fast before any connection is opened. The exception's parameter name is the
+        ' connection type's name.
+        If String.IsNullOrEmpty(nConnClass.Database) Then
+            Throw New ArgumentException("The Conn Class catelog is not populated.", nConnClass.GetType.Name.Trim)
+        End If
+        ' Init and Dispose are applied to the object returned by Clone, not to nConnClass itself.
+        Dim nconn As TWO.Connection.Connection = CType(nConnClass.Clone, TWO.Connection.Connection)
+        nconn.Init()
+        Try
+            Using nLinqDB As New CompanyDataDataContext(TWO.Authentication.Security.ConvertToUnsecureString(nconn.SecuredConnectionString))
+                ' ReadUncommitted lets the lookup see rows that other transactions have not
+                ' committed yet.
+                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Required, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
+                    nconn.dbConnect(nLinqDB)
+                    Try
+                        ' Any error here is swallowed and the function returns False, including a
+                        ' Nothing case number. A database failure therefore reads as "not found".
+                        Return nLinqDB.existsCaseNumber(nCaseNumber.Trim)
+                    Catch ex As Exception
+                        'do nothing
+                    Finally
+                        nLinqDB.Connection.Close()
+                        nLinqDB.Connection.Dispose()
+                    End Try
+                End Using
+            End Using
+            Return False
+        Catch ex As Exception
+            Throw ex
+        Finally
+            nconn.Dispose()
+        End Try
+    End Function
+
+#End Region
+
+End Class
+End Namespace

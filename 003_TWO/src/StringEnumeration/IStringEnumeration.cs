@@ -1,0 +1,7 @@
+namespace TWO.StringEnumeration
+{
+    public interface IStringEnumeration
+    {
+        string ToString();
+    }
+}
