@@ -347,7 +347,7 @@ namespace TWO.Data
         public static Dictionary<string, string> ListODBCsources()
         {
             int result;
-            int henv = 0;
+            IntPtr henv = IntPtr.Zero;
             var odbcSources = new Dictionary<string, string>();
 
             if (OdbcWrapper.SQLAllocEnv(ref henv) != -1)
@@ -399,10 +399,10 @@ namespace TWO.Data
         internal static class OdbcWrapper
         {
             [DllImport("odbc32.dll")]
-            public static extern int SQLDataSources(int EnvHandle, int Direction, StringBuilder ServerName, int ServerNameBufferLenIn, ref int ServerNameBufferLenOut, StringBuilder Driver, int DriverBufferLenIn, ref int DriverBufferLenOut);
+            public static extern int SQLDataSources(IntPtr EnvHandle, int Direction, StringBuilder ServerName, int ServerNameBufferLenIn, ref int ServerNameBufferLenOut, StringBuilder Driver, int DriverBufferLenIn, ref int DriverBufferLenOut);
 
             [DllImport("odbc32.dll")]
-            public static extern int SQLAllocEnv(ref int EnvHandle);
+            public static extern int SQLAllocEnv(ref IntPtr EnvHandle);
         }
     }
 }
