@@ -268,7 +268,7 @@ namespace TWO.ErrHandler.BAL
                 ds.ReadXml(xmlDataLocation);
 
 
-                if ((from row in ds.Tables["RecordType"].AsEnumerable() select row).Count() != 0)
+                if (ds.Tables.Contains("RecordType") && (from row in ds.Tables["RecordType"].AsEnumerable() select row).Count() != 0)
                 {
 
                     BindingSource bindingSrcRecordType = new BindingSource();

@@ -143,7 +143,7 @@ Public Class ErrHandler
         Dim strDir12 As String
 
         strDir12 = ErrLogLocation
-        Dim fs2 As Microsoft.VisualBasic.Devices.FileSystem
+        Dim fs2 As Microsoft.VisualBasic.MyServices.FileSystemProxy
         fs2 = My.Computer.FileSystem
         If (fs2.FileExists(strDir12)) Then
             fs2.DeleteFile(strDir12)
@@ -198,7 +198,7 @@ Public Class ErrHandler
 
         Dim strDir34 As String
 
-        Dim fs34 As Microsoft.VisualBasic.Devices.FileSystem
+        Dim fs34 As Microsoft.VisualBasic.MyServices.FileSystemProxy
 
         fs34 = My.Computer.FileSystem
 
