@@ -4,7 +4,6 @@ Option Explicit On
 Partial Friend Class CompanyDataDataContext
     Inherits System.Data.Linq.DataContext
 
-    Private Const SEQUENCE_NUMBER As Integer = &H4000
 
     Public Function getSOPDistribution(ByVal nSopNumber As String, ByVal nSopType As Short) As IEnumerable(Of SOP10102)
         Try

@@ -6,7 +6,6 @@ Imports System.Linq.Expressions
 Partial Friend Class CompanyDataDataContext
 	Inherits System.Data.Linq.DataContext
 	
-	Private Const SEQUENCE_NUMBER As Integer = 16384
 
     Public Function existsLineSequenceInTable(nLineSequence As Integer, nTableName As String) As Boolean
         Select Case nTableName.ToUpper

@@ -1,23 +1,6 @@
 Partial Class CompanyDataDataContext
     Inherits System.Data.Linq.DataContext
 
-    Public Function getAdewIVTrxsBatchHdr(nBatchNumber As [String], nNonIV As Integer) As IEnumerable(Of WELVOVEX_Adv_Data_IV_WORK)
-
-        If (nNonIV = 1) Then
-            Dim advIVHdrBatches = (From results In WELVOVEX_Adv_Data_IV_WORKs
-                                    Where results.BACHNUMB = nBatchNumber
-                                    Group By results.BACHNUMB, results.Transaction_Date Into Group)
-            Return advIVHdrBatches
-        End If
-
-        Dim advIVHdrBatches_2 = (From results In WELVOVEX_Adv_Data_IV_WORKs Join items In ItemMstrs On results.Billing_Code Equals items.ITEMNMBR
-                                                    Where results.BACHNUMB = nBatchNumber And items.ITEMTYPE = 1
-                                                    Group By results.BACHNUMB, results.Transaction_Date Into Group)
-
-        Return advIVHdrBatches_2
-
-    End Function
-
     Public Function existsAdewIVTrxs(nBatchNumber As String, nLineItemSeq As String) As [Boolean]
         Try
 

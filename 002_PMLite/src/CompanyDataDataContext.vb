@@ -59,12 +59,6 @@ Partial Friend Class CompanyDataDataContext
         End Get
     End Property
 
-    Friend ReadOnly Property SOLRONOR_Batch_HDR_Works() As System.Data.Linq.Table(Of SOLRONOR_Batch_HDR_Work)
-        Get
-            Return Me.GetTable(Of SOLRONOR_Batch_HDR_Work)()
-        End Get
-    End Property
-
     Friend ReadOnly Property SOLRONOR_WorkInProcess_OPENs() As System.Data.Linq.Table(Of SOLRONOR_WorkInProcess_OPEN)
         Get
             Return Me.GetTable(Of SOLRONOR_WorkInProcess_OPEN)()

@@ -46,7 +46,7 @@ Public Class PayablesHelper
             ' Database, server and user must be set. The password may be left empty.
             If ConnCls.Database = Nothing OrElse ConnCls.Server = Nothing OrElse ConnCls.User = Nothing Then Throw New ArgumentException("db connection items are missing.", "1")
 
-            Dim sqlConn As SqlConnection = BuildSqlConnection(ConnCls.Server, ConnCls.User, ConnCls.Password, ConnCls.Database)
+            Dim sqlConn As SqlConnection = Connectivity.BuildSqlConnection(ConnCls.Server, ConnCls.User, ConnCls.Password, ConnCls.Database)
 
             With New CompanyDataDataContext(sqlConn)
                 Try
@@ -107,7 +107,7 @@ Public Class PayablesHelper
 
             If ConnCls.Database = Nothing OrElse ConnCls.Server = Nothing OrElse ConnCls.User = Nothing Then Throw New ArgumentException("db connection items are missing.", "1")
 
-            Dim sqlConn As SqlConnection = BuildSqlConnection(ConnCls.Server, ConnCls.User, ConnCls.Password, ConnCls.Database)
+            Dim sqlConn As SqlConnection = Connectivity.BuildSqlConnection(ConnCls.Server, ConnCls.User, ConnCls.Password, ConnCls.Database)
 
             Using companyCtx As New CompanyDataDataContext(sqlConn)
             With companyCtx

@@ -6,7 +6,7 @@ Imports PMLiteMyTypes = PMLite.myTypes
 Imports PMLite.Helper
 Imports PMLite.Data
 
-<Microsoft.VisualBasic.ComClass()> Public Class PmliteHelper
+<Microsoft.VisualBasic.ComClass()> Partial Public Class PmliteHelper
 	Inherits PMLite.Helper.KeysRecord
 
 #Region "COM Overrides"

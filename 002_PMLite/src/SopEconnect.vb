@@ -5,7 +5,7 @@ Imports Microsoft.Dynamics.GP.eConnect
 Imports System.Transactions
 
 
-Public Class SopEconnect
+Partial Public Class SopEconnect
     Implements IDisposable
 
     Private Const SEQUENCE_NUMBER As Integer = 16384

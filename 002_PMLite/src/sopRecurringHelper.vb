@@ -5,7 +5,6 @@ Imports TWO.Connection
 ''' TALROTORecurringClassObj, call copyDataToLists, then copyDataFromLists; the same object is passed
 ''' to the read and the write.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class sopRecurringHelper
     Implements IDisposable

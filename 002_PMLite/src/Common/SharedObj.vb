@@ -149,7 +149,7 @@ Public Class SharedObj
     ''' This changes the status fields of the WIP row in place but does not call SubmitChanges. The
     ''' caller must save it.
     ''' </summary>
-    Friend Sub populateInvoiceKeyRecord(nBatchNumber As String, nKeysRecord As PMLite.Helper.PmliteHelper, nWipRecord As SOLRONOR_WorkInProcess_OPEN, nControlNumber As String, nControlType As Short)
+    Friend Sub populateInvoiceKeyRecord(nBatchNumber As String, nKeysRecord As PMLite.PmliteHelper, nWipRecord As SOLRONOR_WorkInProcess_OPEN, nControlNumber As String, nControlType As Short)
 
 
         'Set Bit at Zero to turn off and Clear the import from WELVOVEX bit for this record, was set when WIP was created from WELVOVEX

@@ -602,9 +602,9 @@ Friend Class eConnCls
                     ' Day 15 takes the first branch. Both branches depend on Common.EOM, so the
                     ' result for this code follows whatever that returns for the given date.
                     If nOldDate.Day <= 15 Then
-                        Return Common.EOM(nOldDate)
+                        Return TWO.Shared.Common.EOM(nOldDate)
                     Else
-                        Return Common.EOM(nOldDate).AddDays(15)
+                        Return TWO.Shared.Common.EOM(nOldDate).AddDays(15)
                     End If
                 ' Fixed steps. 3 Jan plus 7 days gives 10 Jan, and the bi-weekly code below gives
                 ' 17 Jan from the same date.

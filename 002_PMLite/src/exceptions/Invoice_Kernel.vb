@@ -52,7 +52,7 @@ Class dravonixErr
     Public Property ErrNumber As Integer
 End Class
 <ComVisible(False)>
-Class SharedObjects
+Partial Module SharedObjects
     Public Enum eConnTrxType
         MstrRecordCreate
         MstrRecordUpdate
@@ -67,7 +67,7 @@ Class SharedObjects
     ''' property and each must be writable. Any failure is rethrown as dravonixErr number 1 carrying
     ''' only the original message. Reference values are shared, not duplicated.
     ''' </summary>
-    Friend Shared Sub cloneGPObj(ByRef nMyErrCls As TWO.ErrHandler.ErrHandler, srcObj As Object, destObj As Object)
+    Friend Sub cloneGPObj(ByRef nMyErrCls As TWO.ErrHandler.ErrHandler, srcObj As Object, destObj As Object)
         Try
             Dim pField As System.Reflection.PropertyInfo = Nothing
             For Each pField In srcObj.GetType().GetProperties()
@@ -88,7 +88,7 @@ Class SharedObjects
     ''' </summary>
     ''' <param name="nTrxType"></param>
     ''' <remarks></remarks>
-    Friend Shared Sub eConnectProcess(ByRef eConnCls As eConnCls, nTrxType As eConnTrxType)
+    Friend Sub eConnectProcess(ByRef eConnCls As eConnCls, nTrxType As eConnTrxType)
         With eConnCls
             Dim Error_Object As New Microsoft.Dynamics.GP.eConnect.eConnectFault
             Dim strDocument As String = Nothing
@@ -182,7 +182,7 @@ Class SharedObjects
 
     End Sub
 
-    Friend Shared Function getPayablesPostingStatus(value As Integer) As Boolean
+    Friend Function getPayablesPostingStatus(value As Integer) As Boolean
         Dim rtnValue As String = String.Empty
 
         ' Tests the character at index 1 of the flipped binary string. A string shorter than two
@@ -198,14 +198,14 @@ Class SharedObjects
     ''' Copies public fields only. The destination must be of the source's type, or of a type
     ''' derived from it, for SetValue to accept it.
     ''' </summary>
-    Friend Shared Sub cloneFields(srcObj As Object, destObj As Object)
+    Friend Sub cloneFields(srcObj As Object, destObj As Object)
         Dim pField As System.Reflection.FieldInfo = Nothing
         For Each pField In srcObj.GetType().GetFields()
             pField.SetValue(destObj, pField.GetValue(srcObj), Reflection.BindingFlags.Public, Nothing, Nothing)
         Next
     End Sub
 
-    Friend Shared Sub cloneProperties(srcObj As Object, destObj As Object)
+    Friend Sub cloneProperties(srcObj As Object, destObj As Object)
         Dim pField As System.Reflection.PropertyInfo = Nothing
         For Each pField In srcObj.GetType().GetProperties()
             ' Property names are matched exactly, and source properties with no same-named
@@ -223,14 +223,14 @@ Class SharedObjects
     ''' Same as cloneProperties, but with no skipped names and no check that the destination has
     ''' each property.
     ''' </summary>
-    Friend Shared Sub clonePropertiesOrig(srcObj As Object, destObj As Object)
+    Friend Sub clonePropertiesOrig(srcObj As Object, destObj As Object)
         Dim pField As System.Reflection.PropertyInfo = Nothing
         For Each pField In srcObj.GetType().GetProperties()
             pField.SetValue(destObj, pField.GetValue(srcObj, Nothing), Nothing)
         Next
     End Sub
 
-    Friend Shared Sub cloneLinqTableCommonFields(srcObj As Object, destObj As Object, keyfields() As String)
+    Friend Sub cloneLinqTableCommonFields(srcObj As Object, destObj As Object, keyfields() As String)
         Dim pField As System.Reflection.PropertyInfo = Nothing
         For Each pField In srcObj.GetType().GetProperties()
             ' DEX_ROW_ID is never copied, so the destination row keeps its own identity value.
@@ -247,7 +247,7 @@ Class SharedObjects
         Next
     End Sub
 
-    Friend Shared Sub loadLinqTblDefaults(nObj As Object)
+    Friend Sub loadLinqTblDefaults(nObj As Object)
         For Each PropertyInf In nObj.GetType().GetProperties()
             Dim myPropTypeName As String = PropertyInf.PropertyType.Name.Trim
             ' Matching is on the type's Name, so Nullable(Of DateTime), whose name is Nullable`1,
@@ -267,7 +267,7 @@ Class SharedObjects
     ''' removed. {"A","B"} gives "A, B". An empty array makes Remove throw, because the length minus
     ''' 2 is -2.
     ''' </summary>
-    Friend Shared Function ArrayToString(nArray As String(), Optional nDelimiter As Char = ","c) As String
+    Friend Function ArrayToString(nArray As String(), Optional nDelimiter As Char = ","c) As String
         Dim sb As New System.Text.StringBuilder
         For Each element As String In nArray
             sb.Append(element)
@@ -276,5 +276,5 @@ Class SharedObjects
         sb.Remove(sb.Length - 2, 2)
         Return sb.ToString
     End Function
-End Class
+End Module
 End Namespace
