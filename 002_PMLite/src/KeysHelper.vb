@@ -330,9 +330,8 @@ Public Class KeysHelper : Implements IDisposable
                     Dim nKeyRecord As New SOLRONOR_KeysMstrs()
                     If LineItemSequence = 0 Then : LineItemSequence = getNextLineSequenceNumber() : End If
                     CopyKeyPropertiesToLinq(nKeyRecord)
-                    ' The row is only queued on the shared context and is written when
-                    ' SubmitChanges runs on CompanyDataContext.
                     .SOLRONOR_KeysMstrs.InsertOnSubmit(nKeyRecord)
+                    .SubmitChanges()
                     .Connection.Close()
                 End With
             End Using

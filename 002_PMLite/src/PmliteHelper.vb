@@ -255,7 +255,7 @@ Imports PMLite.Data
 					dc.Connection.Close()
 				End Using
 			End Using
-
+			Return True
 		Catch ex As Exception
 			Throw ex
 		End Try
@@ -296,7 +296,7 @@ Imports PMLite.Data
 						End With
 						'--- Manipulate data fields based upon Batch Source.
 						'
-						Select Case holder.SingleOrDefault.h.BCHSOURC
+						Select Case holder.SingleOrDefault.h.BCHSOURC.Trim
 							' Sales, time entry and non-legal sources take the customer number,
 							' payables sources take the vendor ID; any other source leaves
 							' ControlID unset.

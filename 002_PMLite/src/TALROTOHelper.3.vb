@@ -629,7 +629,7 @@ Public Class TALROTOHelper
                     ' SingleOrDefault throws when more than one row matches the keys, and that
                     ' ends in LastDBError 9.
                     SharedCode.SharedObjects.cloneProperties(getRecord.SingleOrDefault, Me.TALROTORecord)
-                    Me.CopyToBuffer()
+                    Me.CopyFromBuffer()
                     Me.LastDBError = 0
                 Else
                     Me.LastDBError = 18

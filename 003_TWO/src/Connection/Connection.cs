@@ -62,11 +62,11 @@ namespace TWO.Connection
         }
 
         /// <summary>
-        /// Connects the context when it has no connection string yet.
+        /// Connects the context unless its connection is open already.
         /// </summary>
         public void CheckConnection(DataContext db)
         {
-            if (string.IsNullOrEmpty(db.Connection.ConnectionString)) dbConnect(db);
+            if (db.Connection.State != System.Data.ConnectionState.Open) dbConnect(db);
         }
 
         public object Clone()
