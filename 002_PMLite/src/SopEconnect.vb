@@ -88,6 +88,7 @@ Partial Public Class SopEconnect
             If String.IsNullOrEmpty(nBatchNumber) Then
                 Throw New ArgumentException("Batch number for Payables was missing.")
             End If
+            ConnClass.dbConnect(CompanyDataContext)
             'build query for invoices under the batch
 
 
