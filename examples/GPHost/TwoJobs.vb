@@ -67,6 +67,7 @@ Public Module TwoJobs
         Console.WriteLine("BuildSqlConnection:        " & Connectivity.BuildSqlConnection(dsn, conn.User, conn.Password, db).ConnectionString)
         Dim loaded = Connectivity.LoadConnStr(fromDsn, conn.Password, db)
         Dump("LoadConnStr (no DataContext)", loaded)
+        Dump("LoadConnStr (DataContext test)", Connectivity.LoadConnStr(fromDsn, conn.Password, db, New System.Data.Linq.DataContext(New SqlClient.SqlConnection())))
         Dim withPwd = Connectivity.ConnectionStringAddPassword(Security.ConvertToSecureString(fromDsn), conn.Password)
         Console.WriteLine("ConnectionStringAddPassword: " & Security.ConvertToUnsecureString(withPwd))
         Dim switched = Connectivity.ConnectionStringDBSwitch(withPwd, newDb)
