@@ -51,9 +51,9 @@ Partial Friend Class CompanyDataDataContext
         ' When the existence check fails, nothing is deleted and no error is raised.
         If Me.existsTALROTOVoucherDetails(nDocumentNumber, nContrlType) Then
             ' DeleteOnSubmit only queues each deletion, and SubmitChanges sends them all at once.
-            ' If SubmitChanges throws, Complete is skipped, and disposing the scope rolls every
-            ' deletion back.
-            Using ts As New System.Transactions.TransactionScope
+            ' If SubmitChanges throws, its own transaction rolls every deletion back.
+            ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+            Using ts As New System.Transactions.TransactionScope(System.Transactions.TransactionScopeOption.Suppress)
                 For Each dtl In From ele In Me.TALROTO_Voucher_DTLs Where ele.VCHRNMBR = nDocumentNumber.Trim _
                                 And ele.CNTRLTYP = nContrlType
                     Me.TALROTO_Voucher_DTLs.DeleteOnSubmit(dtl)

@@ -88,9 +88,8 @@ Friend Class GetNextDocmentNumbers
             ' set before the call.
             Dim nConnclass As TWO.Connection.Connection = CType(ConnInfo.ConnCls.Clone, TWO.Connection.Connection)
             Using nLinqDb As New CompanyDataDataContext
-                ' The read runs under ReadUncommitted, so it can see rows that other transactions
-                ' have not committed.
-                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Required, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
+                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Suppress, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                     Try
                         nConnclass.dbConnect(nLinqDb)
                         nValue = nLinqDb.getNextTALROTOVoucherDetailsLineSeqNumber(nPayablesClass.VoucherNumber.Trim, nPayablesClass.ControlType)
@@ -120,7 +119,8 @@ Friend Class GetNextDocmentNumbers
             ' only fails when this line runs.
             Dim nConnclass As Object = ConnInfo.ConnCls.Clone
             Using nLinqDb As New CompanyDataDataContext
-                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Required, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
+                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Suppress, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                     Try
                         nConnclass.dbConnect(nLinqDb)
                         nValue = nLinqDb.getNextTALROTOVoucherDetailsLineSeqNumber(nSOPHeader.SOPNumber.Trim, nSOPHeader.SopType)

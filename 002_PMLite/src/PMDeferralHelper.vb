@@ -316,9 +316,9 @@ Imports PMLite.myTypes
                 oPayablesVoucher.PONumber = PONumber
 
                 Dim oTALROTOTransaction As New TALROTOTransaction
-                ' The transaction is given ConnCls itself, while the deferral class below gets a
-                ' Clone.
-                oTALROTOTransaction.ConnCls = ConnCls
+                ' The transaction is given a Clone, as the deferral class below is: disposing each
+                ' line's transaction disposes its connection, which the caller still holds otherwise.
+                oTALROTOTransaction.ConnCls = ConnCls.Clone
                 ' DocumentDate becomes the GL posting date with the override off. An unset
                 ' DocumentDate posts as 1/1/1900.
                 With oTALROTOTransaction.Record

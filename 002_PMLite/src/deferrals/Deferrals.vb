@@ -352,7 +352,8 @@ Namespace deferrals
 
                         ' Each insert commits in its own scope, so lines already written stay in
                         ' place if a later row fails.
-                        Using ts As New System.Transactions.TransactionScope
+                        ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                        Using ts As New System.Transactions.TransactionScope(TransactionScopeOption.Suppress)
                             pdb.TALROTO_Voucher_DTLs.InsertOnSubmit(TALROTOLine)
                             pdb.SubmitChanges()
                             ts.Complete()
@@ -1034,7 +1035,8 @@ Namespace deferrals
 
                                 ' Each line commits on its own, so an exception part way through
                                 ' keeps the lines already inserted.
-                                Using ts As New System.Transactions.TransactionScope
+                                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                                Using ts As New System.Transactions.TransactionScope(TransactionScopeOption.Suppress)
                                     pdb.TALROTO_Voucher_DTLs.InsertOnSubmit(TALROTOLine)
                                     pdb.SubmitChanges()
                                     ts.Complete()
@@ -1091,7 +1093,8 @@ Namespace deferrals
                                 .Original_Line_Sequence = nTALROTOTrxClass.Record.Original_Line_Sequence
                                 .CB_ShowVendorToggle = nTALROTOTrxClass.Record.CB_ShowVendorToggle
                             End With
-                            Using ts As New System.Transactions.TransactionScope
+                            ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                            Using ts As New System.Transactions.TransactionScope(TransactionScopeOption.Suppress)
                                 pdb.TALROTO_Voucher_DTLs.InsertOnSubmit(TALROTOLine)
                                 pdb.SubmitChanges()
                                 ts.Complete()
@@ -1130,12 +1133,12 @@ Namespace deferrals
         End Function
         ''' <summary>
         ''' Matches up the line item records created and stored in the SOP10200 table with the GP Distribution records created to distributed
-        ''' the deferreing GL distributins needed.  If there are no lines or no deferrals, returns a null value.
+        ''' the deferreing GL distributins needed.  If there are no lines or no deferrals, returns an empty list.
         ''' </summary>
         ''' <param name="nSopInfo">Current SOP Header Fields</param>
         ''' <param name="nLines">An ordered list (If possible) of Line Item records</param>
         ''' <param name="nDeferrals">An ordered list (If possible) of Deferral Distribtuions</param>
-        ''' <returns>Either a null value if there are no lines or deferrals or the current list
+        ''' <returns>Either an empty list if there are no lines or deferrals or the current list
         ''' of actual Line Items to be disitibuted for the current SOP Number.</returns>
         ''' <remarks></remarks>
         Function matchupLinesWithDeferrals(nSopInfo As SOPHeaderFields, nLines As IEnumerable(Of ListOfLineItems), nDeferrals As IEnumerable(Of ListOfDeferralDistributions)) As List(Of ListOfLineItems)
@@ -1145,9 +1148,8 @@ Namespace deferrals
                 Using ConnClass As Object = Me.ConnClass.Clone
                     ConnClass.Init()
                     ConnClass.CheckConnection(CompanyDB)
-                    ' Empty lines or empty deferrals return Nothing. Otherwise a list is returned,
-                    ' and it is empty when the deferral product is off or the document has no
-                    ' sales distributions.
+                    ' Empty lines or empty deferrals return an empty list. It is also empty when the
+                    ' deferral product is off or the document has no sales distributions.
                     If nLines.Count > 0 AndAlso nDeferrals.Count > 0 Then
                         If DeferralProductInstalled AndAlso CompanyDB.existsSOPDistribution(nSopInfo.SOPNumber.Trim, nSopInfo.SopType, GPSopDistributionsTypes.Sales) Then
                             'Are the sales distributions in the same order as the line items (Sequence, etc)
@@ -1167,7 +1169,7 @@ Namespace deferrals
                         End If
                         Return result
                     End If
-                    Return Nothing
+                    Return result
                 End Using
             Catch ex As Exception
                 Throw ex
@@ -1195,9 +1197,9 @@ Namespace deferrals
                         Select New ListOfDeferralDistributions With {.DistributionCount = Group.Count, .DistSequenceNumber = PP_Sequencer, _
                             .TotalDistributedAmount = Group.Sum(Function(g) g.TRXAMNT)}
                     End If
-                    ' Nothing is returned when the product is off or the document has no
+                    ' An empty list is returned when the product is off or the document has no
                     ' deferrals.
-                    Return Nothing
+                    Return New List(Of ListOfDeferralDistributions)
                 End Using
             Catch ex As Exception
                 Throw ex
@@ -1255,7 +1257,8 @@ Namespace deferrals
                     Using CompanyDB
                         ConnClass.dbConnect(CompanyDB)
                         'destroy all the current sop sales distributions
-                        Using scopeTrxRecreateDist As New Transactions.TransactionScope
+                        ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                        Using scopeTrxRecreateDist As New Transactions.TransactionScope(TransactionScopeOption.Suppress)
                             Dim sophdrnfo As SOPHeaderFields = New SOPHeaderFields With {.SOPNumber = nSopNumber.Trim, .SopType = nSopType}
                             If destroySOPCurrentDistributions(sophdrnfo, GPSopDistributionsTypes.Sales) Then
                                 'get all the line items as well as accounts and amounts by line item sequence fromt 10200 table
