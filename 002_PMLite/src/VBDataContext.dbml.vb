@@ -19,7 +19,7 @@ Partial Friend Class CompanyDataDataContext
                                 Select results.VENDORID, results.PSTGSTUS, results.DOCNUMBR
 
                 For Each vendor In myVendors.Distinct
-                    If Not SharedCode.SharedObjects.getPayablesPostingStatus(vendor.PSTGSTUS) Then
+                    If Not SharedCode.SharedObjects.getPayablesPostingStatus(vendor.PSTGSTUS) AndAlso Not mMyList.Contains(Tuple.Create(vendor.VENDORID.Trim(), vendor.DOCNUMBR.Trim())) Then
                         mMyList.Add(Tuple.Create(vendor.VENDORID.Trim(), vendor.DOCNUMBR.Trim()))
                     End If
                 Next
@@ -30,7 +30,7 @@ Partial Friend Class CompanyDataDataContext
                                 Select results.VENDORID, results.PSTGSTUS
 
                 For Each vendor In myVendors.Distinct
-                    If Not SharedCode.SharedObjects.getPayablesPostingStatus(vendor.PSTGSTUS) Then
+                    If Not SharedCode.SharedObjects.getPayablesPostingStatus(vendor.PSTGSTUS) AndAlso Not mMyList.Contains(Tuple.Create(vendor.VENDORID.Trim(), String.Empty)) Then
                         mMyList.Add(Tuple.Create(vendor.VENDORID.Trim(), String.Empty))
                     End If
                 Next

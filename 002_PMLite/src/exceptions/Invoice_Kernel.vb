@@ -185,8 +185,7 @@ Partial Module SharedObjects
     Friend Function getPayablesPostingStatus(value As Integer) As Boolean
         Dim rtnValue As String = String.Empty
 
-        ' Tests the character at index 1 of the flipped binary string. A string shorter than two
-        ' characters makes Substring throw.
+        ' Tests the character at index 1 of the flipped binary string: bit 2, Payables.
         If Flip(DecToBin(value)).Substring(1, 1) = "1" Then
             Return True
         Else

@@ -42,10 +42,10 @@ namespace TWO.Shared
             return (value & (1 << (bit - 1))) != 0;
         }
 
-        /// <summary>Binary digits of a number, most significant first.</summary>
+        /// <summary>Binary digits of a number, most significant first, at least 16 (a status word's bits), so callers can index any bit.</summary>
         public static string DecToBin(int value)
         {
-            return Convert.ToString(value, 2);
+            return Convert.ToString(value, 2).PadLeft(16, '0');
         }
 
         public static string Flip(string value)
