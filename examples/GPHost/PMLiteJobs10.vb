@@ -1,7 +1,6 @@
 ' PM Lite (002) jobs P6-P10 of PLAN.md (PMDeferralHelper): voucher and sales document job lines, deferrals, sales
 ' distributions. NAME=VALUE arguments set the helper's properties; "seed" first puts in sample rows for the document
 ' named by VoucherNumber (SOP number for P7-P9) and ProjectNumber, replacing what it held.
-Imports System.Data.SqlClient
 Imports System.Globalization
 
 Public Module PMLiteDeferralJobs
@@ -17,53 +16,6 @@ Public Module PMLiteDeferralJobs
         Return h
     End Function
 
-    Private Function Db() As SqlConnection
-        Dim conn = HostConnection()
-        Dim c = TWO.Data.Connectivity.BuildSqlConnection(conn.Server, conn.User, conn.Password, conn.Database)
-        c.Open()
-        Return c
-    End Function
-
-    ''' <summary>Puts in a row: the given column/value pairs, every other column blank, 0 or 1900-01-01.</summary>
-    Private Sub Insert(table As String, ParamArray pairs() As Object)
-        Using c = Db()
-            Dim cmd As New SqlCommand("", c), cols As New List(Of String)
-            Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
-                For i = 0 To r.FieldCount - 1
-                    If r.GetName(i) = "DEX_ROW_ID" Then Continue For
-                    cols.Add(r.GetName(i))
-                    Dim k = Array.FindIndex(pairs, Function(x) r.GetName(i).Equals(TryCast(x, String), StringComparison.OrdinalIgnoreCase))
-                    cmd.Parameters.AddWithValue("@" & r.GetName(i), If(k >= 0, pairs(k + 1), If(r.GetFieldType(i) Is GetType(String), "",
-                        If(r.GetFieldType(i) Is GetType(DateTime), CObj(#1/1/1900#), If(r.GetFieldType(i) Is GetType(Byte()), New Byte(3) {}, 0)))))
-                Next
-            End Using
-            cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (@" & String.Join(", @", cols) & ")"
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Sub Exec(text As String, ParamArray values() As Object)
-        Using c = Db(), cmd As New SqlCommand(text, c)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Sub Print(text As String, ParamArray values() As Object)
-        Using c = Db(), cmd As New SqlCommand(text, c)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Using r = cmd.ExecuteReader()
-                While r.Read()
-                    Console.WriteLine("  " & String.Join(", ", Enumerable.Range(0, r.FieldCount).Select(Function(i) r.GetName(i) & "=" & r(i).ToString().TrimEnd())))
-                End While
-            End Using
-        End Using
-    End Sub
-
     Private Sub PrintErr(err As Object)
         Console.WriteLine("ErrNumber = " & err.ErrNumber & ", ErrMsg = " & err.ErrMsg)
     End Sub
@@ -75,21 +27,21 @@ Public Module PMLiteDeferralJobs
 
     ''' <summary>The project, and the document's job header and lines removed (and the header put back when asked).</summary>
     Private Sub SeedDocument(h As Object, withHeader As Boolean)
-        Exec("DELETE FROM dbo.SOLRONOR00100 WHERE Case_Number = @p0", h.ProjectNumber)
-        Insert("SOLRONOR00100", "Case_Number", h.ProjectNumber, "Task_Code", "TASK1", "Project_Component", "COMP1")
-        Exec("DELETE FROM dbo.TALROTO20000 WHERE VCHRNMBR = @p0", h.VoucherNumber)
-        Exec("DELETE FROM dbo.TALROTO00401 WHERE VCHRNMBR = @p0", h.VoucherNumber)
-        If withHeader Then Insert("TALROTO00401", "VCHRNMBR", h.VoucherNumber, "CNTRLTYP", h.ControlType, "DOCNUMBR", h.VendorDocNumber)
+        Sql("DELETE FROM dbo.SOLRONOR00100 WHERE Case_Number = @p0", h.ProjectNumber)
+        PutRow("SOLRONOR00100", "Case_Number", h.ProjectNumber, "Task_Code", "TASK1", "Project_Component", "COMP1")
+        Sql("DELETE FROM dbo.TALROTO20000 WHERE VCHRNMBR = @p0", h.VoucherNumber)
+        Sql("DELETE FROM dbo.TALROTO00401 WHERE VCHRNMBR = @p0", h.VoucherNumber)
+        If withHeader Then PutRow("TALROTO00401", "VCHRNMBR", h.VoucherNumber, "CNTRLTYP", h.ControlType, "DOCNUMBR", h.VendorDocNumber)
         For Each t In {"PM10100 WHERE VCHRNMBR", "PP000100 WHERE PP_Document_Number", "PP000101 WHERE PP_Document_Number", "SOP10200 WHERE SOPNUMBE", "SOP10102 WHERE SOPNUMBE"}
-            Exec("DELETE FROM dbo." & t & " = @p0", h.VoucherNumber)
+            Sql("DELETE FROM dbo." & t & " = @p0", h.VoucherNumber)
         Next
     End Sub
 
     ''' <summary>A deferral schedule of two months on one distribution sequence: header (account 900) and two rows of half the amount.</summary>
     Private Sub SeedDeferral(doc As String, mdl As Integer, recordType As Integer, seq As Integer, amount As Decimal)
-        Insert("PP000100", "PP_Module", mdl, "PP_Record_Type", recordType, "PP_Document_Number", doc, "PP_Sequencer", seq, "ACTINDX", 900, "TRXAMNT", amount)
+        PutRow("PP000100", "PP_Module", mdl, "PP_Record_Type", recordType, "PP_Document_Number", doc, "PP_Sequencer", seq, "ACTINDX", 900, "TRXAMNT", amount)
         For m = 1 To 2
-            Insert("PP000101", "PP_Module", mdl, "PP_Record_Type", recordType, "PP_Document_Number", doc, "PP_Sequencer", seq, "PPOFFSEQ", m, "GLPOSTDT", New Date(2024, m, 28), "TRXAMNT", amount / 2)
+            PutRow("PP000101", "PP_Module", mdl, "PP_Record_Type", recordType, "PP_Document_Number", doc, "PP_Sequencer", seq, "PPOFFSEQ", m, "GLPOSTDT", New Date(2024, m, 28), "TRXAMNT", amount / 2)
         Next
     End Sub
 
@@ -102,9 +54,9 @@ Public Module PMLiteDeferralJobs
         Dim h = Helper(args)
         If args.Contains("seed") Then
             SeedDocument(h, True)
-            Insert("PM10100", "VCHRNMBR", h.VoucherNumber, "DSTSQNUM", 16384, "DISTTYPE", 6, "DEBITAMT", 100D, "DSTINDX", 101)
-            Insert("PM10100", "VCHRNMBR", h.VoucherNumber, "DSTSQNUM", 32768, "DISTTYPE", 4, "DEBITAMT", 8D, "DSTINDX", 102)
-            Insert("PM10100", "VCHRNMBR", h.VoucherNumber, "DSTSQNUM", 49152, "DISTTYPE", 2, "CRDTAMNT", 108D, "DSTINDX", 103)
+            PutRow("PM10100", "VCHRNMBR", h.VoucherNumber, "DSTSQNUM", 16384, "DISTTYPE", 6, "DEBITAMT", 100D, "DSTINDX", 101)
+            PutRow("PM10100", "VCHRNMBR", h.VoucherNumber, "DSTSQNUM", 32768, "DISTTYPE", 4, "DEBITAMT", 8D, "DSTINDX", 102)
+            PutRow("PM10100", "VCHRNMBR", h.VoucherNumber, "DSTSQNUM", 49152, "DISTTYPE", 2, "CRDTAMNT", 108D, "DSTINDX", 103)
             If args.Contains("defer") Then SeedDeferral(h.VoucherNumber, 1, 0, 16384, 100D)
         End If
         PrintErr(If(args(0) = "recreate", h.recreateTalrotoDistributions(), h.createTalrotoDistributions()))
@@ -120,10 +72,10 @@ Public Module PMLiteDeferralJobs
         Dim h = Helper(args)
         If args.Contains("seed") Then
             SeedDocument(h, True)
-            Insert("SOP10200", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "LNITMSEQ", 16384, "SLSINDX", 301, "XTNDPRCE", 100D, "QUANTITY", 4D, "DECPLQTY", 3)
-            Insert("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", 1, "DISTTYPE", 1, "ACTINDX", 301, "CRDTAMNT", 100D)
-            Insert("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", 2, "DISTTYPE", 9, "ACTINDX", 302, "CRDTAMNT", 8D)
-            Insert("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", 3, "DISTTYPE", 2, "ACTINDX", 303, "DEBITAMT", 108D)
+            PutRow("SOP10200", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "LNITMSEQ", 16384, "SLSINDX", 301, "XTNDPRCE", 100D, "QUANTITY", 4D, "DECPLQTY", 3)
+            PutRow("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", 1, "DISTTYPE", 1, "ACTINDX", 301, "CRDTAMNT", 100D)
+            PutRow("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", 2, "DISTTYPE", 9, "ACTINDX", 302, "CRDTAMNT", 8D)
+            PutRow("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", 3, "DISTTYPE", 2, "ACTINDX", 303, "DEBITAMT", 108D)
             If args.Contains("defer") Then SeedDeferral(h.VoucherNumber, 2, h.ControlType, 1, 100D)
         End If
         PrintErr(h.createSOPTalrotoDistributions())
@@ -140,11 +92,11 @@ Public Module PMLiteDeferralJobs
         If args.Contains("seed") Then
             SeedDocument(h, False)
             For l = 1 To 2
-                Insert("SOP10200", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "LNITMSEQ", l * 16384, "ITEMNMBR", "ITEM" & l, "ITEMDESC", "Item number " & l,
+                PutRow("SOP10200", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "LNITMSEQ", l * 16384, "ITEMNMBR", "ITEM" & l, "ITEMDESC", "Item number " & l,
                        "SLSINDX", 400 + l, "XTNDPRCE", 50D * l, "QUANTITY", CDec(l))
             Next
             For Each t In {6, 7, 8, 9}
-                Insert("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", t, "DISTTYPE", t, "ACTINDX", 400 + t)
+                PutRow("SOP10102", "SOPTYPE", h.ControlType, "SOPNUMBE", h.VoucherNumber, "SEQNUMBR", t, "DISTTYPE", t, "ACTINDX", 400 + t)
             Next
         End If
         PrintErr(If(args(0) = "recreate", h.recreateSOPTalrotoDistributions(), h.AutoCreateTalrotoSOPDistributions()))
@@ -158,12 +110,12 @@ Public Module PMLiteDeferralJobs
     Public Sub P9(args As String())
         Dim h = Helper(args), doc = args(0), type = CShort(args(1))
         If args.Contains("seed") Then
-            Exec("DELETE FROM dbo.SOP10200 WHERE SOPNUMBE = @p0", doc)
-            Exec("DELETE FROM dbo.SOP10102 WHERE SOPNUMBE = @p0", doc)
-            Insert("SOP10200", "SOPTYPE", type, "SOPNUMBE", doc, "LNITMSEQ", 16384, "SLSINDX", 501, "XTNDPRCE", 60D, "QUANTITY", 1D, "DECPLCUR", 3)
-            Insert("SOP10200", "SOPTYPE", type, "SOPNUMBE", doc, "LNITMSEQ", 32768, "SLSINDX", 502, "XTNDPRCE", 40D, "MRKDNAMT", 1D, "QUANTITY", 2D, "DECPLCUR", 3)
-            Insert("SOP10102", "SOPTYPE", type, "SOPNUMBE", doc, "SEQNUMBR", 16384, "DISTTYPE", 1, "ACTINDX", 500, "CRDTAMNT", 100D)
-            Insert("SOP10102", "SOPTYPE", type, "SOPNUMBE", doc, "SEQNUMBR", 32768, "DISTTYPE", 9, "ACTINDX", 509, "CRDTAMNT", 8D)
+            Sql("DELETE FROM dbo.SOP10200 WHERE SOPNUMBE = @p0", doc)
+            Sql("DELETE FROM dbo.SOP10102 WHERE SOPNUMBE = @p0", doc)
+            PutRow("SOP10200", "SOPTYPE", type, "SOPNUMBE", doc, "LNITMSEQ", 16384, "SLSINDX", 501, "XTNDPRCE", 60D, "QUANTITY", 1D, "DECPLCUR", 3)
+            PutRow("SOP10200", "SOPTYPE", type, "SOPNUMBE", doc, "LNITMSEQ", 32768, "SLSINDX", 502, "XTNDPRCE", 40D, "MRKDNAMT", 1D, "QUANTITY", 2D, "DECPLCUR", 3)
+            PutRow("SOP10102", "SOPTYPE", type, "SOPNUMBE", doc, "SEQNUMBR", 16384, "DISTTYPE", 1, "ACTINDX", 500, "CRDTAMNT", 100D)
+            PutRow("SOP10102", "SOPTYPE", type, "SOPNUMBE", doc, "SEQNUMBR", 32768, "DISTTYPE", 9, "ACTINDX", 509, "CRDTAMNT", 8D)
         End If
         PrintErr(h.RecreateSOPLineDistributions(doc, type))
         Console.WriteLine("SOP10102 distributions of " & doc & ":")

@@ -1,5 +1,4 @@
 ' PM Lite (002) job P12 of PLAN.md: recurring sales documents (sopRecurringHelper, SopEconnect).
-Imports System.Data.SqlClient
 
 Public Module PMLiteRecurringJobs
 
@@ -13,16 +12,16 @@ Public Module PMLiteRecurringJobs
         If seed Then args = args.Skip(1).ToArray()
         Dim oldNum = args(0), newNum = args(1), batch = args(2), source = If(args.Length > 3, args(3), "Sales Entry")
         If seed Then
-            Db("DELETE FROM TALROTO00401 WHERE VCHRNMBR IN (@p0, @p1)", oldNum, newNum)
-            Db("DELETE FROM TALROTO20000 WHERE VCHRNMBR IN (@p0, @p1)", oldNum, newNum)
-            Db("INSERT INTO TALROTO00401 VALUES (@p0, 3, 2, '2024-01-31', 1, '1900-01-01', 0, '1900-01-01', 0, @p0, '', 'BILL', '', 'SALES')", oldNum)
+            Sql("DELETE FROM TALROTO00401 WHERE VCHRNMBR IN (@p0, @p1)", oldNum, newNum)
+            Sql("DELETE FROM TALROTO20000 WHERE VCHRNMBR IN (@p0, @p1)", oldNum, newNum)
+            Sql("INSERT INTO TALROTO00401 VALUES (@p0, 3, 2, '2024-01-31', 1, '1900-01-01', 0, '1900-01-01', 0, @p0, '', 'BILL', '', 'SALES')", oldNum)
             For seq = 1 To 2
-                Db("INSERT INTO TALROTO20000 VALUES (@p0, 3, 2, 1, @p1, 0, @p1, '2024-01-31', 0, '', 'CASE-1', 'TASK', '', '', 'SALES', 0, 'BILL', 'Monthly service', @p2, 1, 2, 2, 100, @p1, 0, 0)", oldNum, seq * 16384, seq * 50D)
+                Sql("INSERT INTO TALROTO20000 VALUES (@p0, 3, 2, 1, @p1, 0, @p1, '2024-01-31', 0, '', 'CASE-1', 'TASK', '', '', 'SALES', 0, 'BILL', 'Monthly service', @p2, 1, 2, 2, 100, @p1, 0, 0)", oldNum, seq * 16384, seq * 50D)
             Next
-            Db("DELETE FROM TWO_Recurring_Batch_TEMP WHERE BACHNUMB = @p0", batch)
-            Db("DELETE FROM SOP30200 WHERE SOPNUMBE = @p0", oldNum)
-            Db("INSERT INTO TWO_Recurring_Batch_TEMP VALUES (@p0, 'Sales Entry', 3, @p1, 3, 30, 0, 'STDINV')", batch, oldNum)
-            Db("INSERT INTO SOP30200 VALUES (3, @p0, @p1, 'Sales Entry', 0, 'SLSTE00000001', 'CUST001', '2024-01-31')", oldNum, batch)
+            Sql("DELETE FROM TWO_Recurring_Batch_TEMP WHERE BACHNUMB = @p0", batch)
+            Sql("DELETE FROM SOP30200 WHERE SOPNUMBE = @p0", oldNum)
+            Sql("INSERT INTO TWO_Recurring_Batch_TEMP VALUES (@p0, 'Sales Entry', 3, @p1, 3, 30, 0, 'STDINV')", batch, oldNum)
+            Sql("INSERT INTO SOP30200 VALUES (3, @p0, @p1, 'Sales Entry', 0, 'SLSTE00000001', 'CUST001', '2024-01-31')", oldNum, batch)
         End If
 
         Dim helper As Object = Create("PMLite.sopRecurringHelper")
@@ -46,27 +45,6 @@ Public Module PMLiteRecurringJobs
             Console.WriteLine("BuildSOPRecurringTrxs " & batch & ": error " & e.ErrNumber & " " & e.ErrorCategory & ": " & e.ErrMessage)
         End Try
         Console.WriteLine("ErrHandler: ErrNumber " & err.ErrNumber & ", ErrMsg """ & err.ErrMsg & """")
-    End Sub
-
-    Private Function Db(text As String, ParamArray values() As Object) As SqlCommand
-        Dim conn = HostConnection()
-        Dim c = TWO.Data.Connectivity.BuildSqlConnection(conn.Server, conn.User, conn.Password, conn.Database)
-        c.Open()
-        Dim cmd As New SqlCommand(text, c)
-        For i = 0 To values.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, values(i))
-        Next
-        If Not text.StartsWith("SELECT") Then cmd.ExecuteNonQuery() : c.Close()
-        Return cmd
-    End Function
-
-    Private Sub Print(text As String, ParamArray values() As Object)
-        Using cmd = Db(text, values), r = cmd.ExecuteReader()
-            While r.Read()
-                Console.WriteLine("  " & String.Join(", ", Enumerable.Range(0, r.FieldCount).Select(Function(i) r.GetName(i) & "=" & r(i).ToString().TrimEnd())))
-            End While
-            cmd.Connection.Close()
-        End Using
     End Sub
 
 End Module

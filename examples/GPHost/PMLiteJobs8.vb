@@ -1,42 +1,8 @@
 ' PM Lite (002) jobs P3, P4, P5 and P11 of the host stand-in: keys records, voucher headers and lines,
 ' history attributes and inquiry lines, one voucher line through the COM properties. "seed" first puts in
 ' the sample rows a job reads (documents starting with P8), so that the job shows on rows of its own.
-Imports System.Data.SqlClient
 
 Public Module PMLiteKeysJobs
-
-    ''' <summary>Runs one statement: a SELECT's first value, else the row count.</summary>
-    Private Function Sql(text As String, ParamArray values() As Object) As Object
-        Dim conn = HostConnection()
-        Using c = TWO.Data.Connectivity.BuildSqlConnection(conn.Server, conn.User, conn.Password, conn.Database)
-            c.Open()
-            Dim cmd As New SqlCommand(text, c)
-            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
-            Return If(text.StartsWith("SELECT"), cmd.ExecuteScalar(), cmd.ExecuteNonQuery())
-        End Using
-    End Function
-
-    ''' <summary>Puts in one company table row: the columns named (name, value, ...), the others blank.</summary>
-    Private Sub PutRow(table As String, ParamArray pairs() As Object)
-        Dim conn = HostConnection()
-        Using c = TWO.Data.Connectivity.BuildSqlConnection(conn.Server, conn.User, conn.Password, conn.Database)
-            c.Open()
-            Dim cols As New List(Of String), cmd As New SqlCommand("", c)
-            Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
-                For i = 0 To r.FieldCount - 1
-                    Dim name = r.GetName(i), t = r.GetFieldType(i)
-                    If name.Equals("DEX_ROW_ID", StringComparison.OrdinalIgnoreCase) Then Continue For
-                    Dim k = Array.FindIndex(pairs, Function(p) TypeOf p Is String AndAlso CStr(p).Equals(name, StringComparison.OrdinalIgnoreCase))
-                    cols.Add(name)
-                    cmd.Parameters.AddWithValue("@p" & cols.Count, If(k >= 0 And k Mod 2 = 0, pairs(k + 1),
-                        If(t Is GetType(String), "", If(t Is GetType(Date), CObj(#1/1/1900#), If(t Is GetType(Byte()), New Byte(3) {}, Convert.ChangeType(0, t))))))
-                Next
-            End Using
-            cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (" &
-                String.Join(", ", cols.Select(Function(x, i) "@p" & (i + 1))) & ")"
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
 
     Private Function NewHelper(progId As String) As Object
         Dim o = Create(progId)

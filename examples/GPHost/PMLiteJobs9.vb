@@ -1,7 +1,5 @@
 ' PM Lite (002) payables jobs of PLAN.md: P1 draft payables invoices from open work-in-process lines,
 ' P2 the next temporary invoice number. "seed" puts in sample rows first.
-Imports System.Data.SqlClient
-
 Public Module PMLitePayablesJobs
 
     Private Function Payables() As Object
@@ -10,48 +8,21 @@ Public Module PMLitePayablesJobs
         Return ph
     End Function
 
-    Private Function Db() As SqlConnection
-        Dim conn = HostConnection()
-        Dim c = TWO.Data.Connectivity.BuildSqlConnection(conn.Server, conn.User, conn.Password, conn.Database)
-        c.Open()
-        Return c
-    End Function
-
-    ''' <summary>Puts in a row: the columns named (name, value, ...), every other column blank, 0 or 1900-01-01.</summary>
-    Private Sub PutRow(c As SqlConnection, table As String, ParamArray pairs() As Object)
-        Dim cols As New List(Of String), cmd As New SqlCommand("", c)
-        Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
-            For i = 0 To r.FieldCount - 1
-                Dim name = r.GetName(i), t = r.GetFieldType(i)
-                If name.Equals("DEX_ROW_ID", StringComparison.OrdinalIgnoreCase) Then Continue For
-                Dim k = Array.FindIndex(pairs, Function(p) name.Equals(TryCast(p, String), StringComparison.OrdinalIgnoreCase))
-                cols.Add(name)
-                cmd.Parameters.AddWithValue("@" & name, If(k >= 0, pairs(k + 1), If(t Is GetType(String), "", If(t Is GetType(Date), CObj(#1/1/1900#), Convert.ChangeType(0, t)))))
-            Next
-        End Using
-        cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (@" & String.Join(", @", cols) & ")"
-        cmd.ExecuteNonQuery()
-    End Sub
-
     ''' <summary>
     ''' Sample rows for BATCH: the setup row (ADUPINNM 1 when grouping by document) and open work lines of
     ''' vendors V1, V2 on projects BATCH-A, BATCH-B (status 1: sent to receivables; 2: sent to payables, skipped);
     ''' no invoices yet.
     ''' </summary>
     Private Sub Seed(batch As String, byDocument As Boolean)
-        Using c = Db()
-            For Each stmt As String In {"DELETE FROM dbo.SOLRONOR50201 WHERE BACHNUMB = @b", "DELETE FROM dbo.SOLRONOR50202 WHERE Case_Number LIKE @b + '-%'",
-                             "DELETE FROM dbo.SOLRONOR10101 WHERE BACHNUMB = @b", "DELETE FROM dbo.PM40100 WHERE UNIQKEY = '1'"}
-                Dim cmd As New SqlCommand(stmt, c)
-                cmd.Parameters.AddWithValue("@b", batch)
-                cmd.ExecuteNonQuery()
-            Next
-            PutRow(c, "PM40100", "UNIQKEY", "1", "ADUPINNM", If(byDocument, 1, 0))
-            For Each l In {({1, "V1", "A", "D1", 0}), ({2, "V1", "B", "D2", 1}), ({3, "V2", "A", "D3", 0}), ({4, "V2", "B", "D3", 0}), ({5, "V2", "B", "D3", 2})}
-                PutRow(c, "SOLRONOR10101", "BACHNUMB", batch, "LNITMSEQ", l(0), "VENDORID", batch & l(1), "Case_Number", batch & "-" & l(2),
-                       "DOCNUMBR", batch & l(3), "Send_to_Payables", 1, "PSTGSTUS", l(4))
-            Next
-        End Using
+        For Each stmt As String In {"DELETE FROM dbo.SOLRONOR50201 WHERE BACHNUMB = @p0", "DELETE FROM dbo.SOLRONOR50202 WHERE Case_Number LIKE @p0 + '-%'",
+                         "DELETE FROM dbo.SOLRONOR10101 WHERE BACHNUMB = @p0", "DELETE FROM dbo.PM40100 WHERE UNIQKEY = '1'"}
+            Sql(stmt, batch)
+        Next
+        PutRow("PM40100", "UNIQKEY", "1", "ADUPINNM", If(byDocument, 1, 0))
+        For Each l In {({1, "V1", "A", "D1", 0}), ({2, "V1", "B", "D2", 1}), ({3, "V2", "A", "D3", 0}), ({4, "V2", "B", "D3", 0}), ({5, "V2", "B", "D3", 2})}
+            PutRow("SOLRONOR10101", "BACHNUMB", batch, "LNITMSEQ", l(0), "VENDORID", batch & l(1), "Case_Number", batch & "-" & l(2),
+                   "DOCNUMBR", batch & l(3), "Send_to_Payables", 1, "PSTGSTUS", l(4))
+        Next
         Console.WriteLine("seeded batch " & batch)
     End Sub
 
@@ -61,16 +32,12 @@ Public Module PMLitePayablesJobs
         If args.Contains("seed") Then Seed(batch, mode = "document")
         Dim err = Payables().AutoCreateInvoices(mode <> "document", mode = "project", batch)
         Dump("AutoCreateInvoices", err)
-        Using c = Db()
-            Dim cmd As New SqlCommand("SELECT h.INVCNMBR, h.VENDORID, h.DOCNUMBR, d.Case_Number, d.LNITMSEQ FROM dbo.SOLRONOR50201 h " &
-                                      "JOIN dbo.SOLRONOR50202 d ON d.BACHNUMB = h.BACHNUMB AND d.INVCNMBR = h.INVCNMBR WHERE h.BACHNUMB = @b ORDER BY h.INVCNMBR, d.LNITMSEQ", c)
-            cmd.Parameters.AddWithValue("@b", batch)
-            Using r = cmd.ExecuteReader()
-                While r.Read()
-                    Console.WriteLine("invoice " & r(0).ToString().Trim() & "  vendor " & r(1).ToString().Trim() & "  document " & r(2).ToString().Trim() &
-                                      "  line " & r(3).ToString().Trim() & " #" & r(4).ToString())
-                End While
-            End Using
+        Using c = Db(), r = Command(c, "SELECT h.INVCNMBR, h.VENDORID, h.DOCNUMBR, d.Case_Number, d.LNITMSEQ FROM dbo.SOLRONOR50201 h " &
+                                       "JOIN dbo.SOLRONOR50202 d ON d.BACHNUMB = h.BACHNUMB AND d.INVCNMBR = h.INVCNMBR WHERE h.BACHNUMB = @p0 ORDER BY h.INVCNMBR, d.LNITMSEQ", {batch}).ExecuteReader()
+            While r.Read()
+                Console.WriteLine("invoice " & r(0).ToString().Trim() & "  vendor " & r(1).ToString().Trim() & "  document " & r(2).ToString().Trim() &
+                                  "  line " & r(3).ToString().Trim() & " #" & r(4).ToString())
+            End While
         End Using
     End Sub
 

@@ -1,6 +1,5 @@
 ' Tests of 002 PMLite jobs P6 to P10 (PMDeferralHelper): voucher and sales document job lines, deferrals, sales
 ' distributions and the queries, on rows of their own (documents P10T...). The progress window needs a display.
-Imports System.Data.SqlClient
 Imports System.Globalization
 Imports PMLite
 Imports PMLite.myTypes
@@ -8,40 +7,14 @@ Imports Xunit
 
 Public Class DeferralJobsTests
 
-    ''' <summary>Puts in one company table row: the columns named (name, value, ...), the others blank.</summary>
-    Private Shared Sub PutRow(table As String, ParamArray pairs() As Object)
-        Using c As New SqlConnection(ConnectionString)
-            c.Open()
-            Dim cols As New List(Of String), cmd As New SqlCommand("", c)
-            Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
-                For i = 0 To r.FieldCount - 1
-                    Dim name = r.GetName(i), t = r.GetFieldType(i)
-                    If name.Equals("DEX_ROW_ID", StringComparison.OrdinalIgnoreCase) Then Continue For
-                    Dim k = Array.FindIndex(pairs, Function(p) name.Equals(TryCast(p, String), StringComparison.OrdinalIgnoreCase))
-                    cols.Add(name)
-                    cmd.Parameters.AddWithValue("@" & name, If(k >= 0, pairs(k + 1), If(t Is GetType(String), "",
-                        If(t Is GetType(Date), CObj(#1/1/1900#), If(t Is GetType(Byte()), New Byte(3) {}, Convert.ChangeType(0, t))))))
-                Next
-            End Using
-            cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (@" & String.Join(", @", cols) & ")"
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>The rows of a query, each as its columns joined by spaces (amounts without trailing zeros, dates as yyyy-MM-dd).</summary>
     Private Shared Function Rows(text As String, ParamArray values() As Object) As String()
         Dim result As New List(Of String)
-        Using c As New SqlConnection(ConnectionString), cmd As New SqlCommand(text, c)
-            c.Open()
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Using r = cmd.ExecuteReader()
-                While r.Read()
-                    result.Add(String.Join(" ", Enumerable.Range(0, r.FieldCount).Select(Function(i) If(TypeOf r(i) Is Decimal, CDec(r(i)).ToString("0.##", CultureInfo.InvariantCulture),
-                        If(TypeOf r(i) Is Date, CDate(r(i)).ToString("yyyy-MM-dd"), r(i).ToString().Trim())))))
-                End While
-            End Using
+        Using c = Db(), r = Command(c, text, values).ExecuteReader()
+            While r.Read()
+                result.Add(String.Join(" ", Enumerable.Range(0, r.FieldCount).Select(Function(i) If(TypeOf r(i) Is Decimal, CDec(r(i)).ToString("0.##", CultureInfo.InvariantCulture),
+                    If(TypeOf r(i) Is Date, CDate(r(i)).ToString("yyyy-MM-dd"), r(i).ToString().Trim())))))
+            End While
         End Using
         Return result.ToArray()
     End Function

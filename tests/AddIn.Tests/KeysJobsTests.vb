@@ -1,31 +1,9 @@
 ' Tests of 002 PMLite jobs P3 (keys records), P4 (voucher headers and lines), P5 (history attributes and
 ' inquiry lines) and P11 (one voucher line through TALROTOHelper), on rows of their own (documents P8T...).
-Imports System.Data.SqlClient
 Imports PMLite
 Imports Xunit
 
 Public Class KeysJobsTests
-
-    ''' <summary>Puts in one company table row: the columns named (name, value, ...), the others blank.</summary>
-    Private Shared Sub PutRow(table As String, ParamArray pairs() As Object)
-        Using c As New SqlConnection(ConnectionString)
-            c.Open()
-            Dim cols As New List(Of String), cmd As New SqlCommand("", c)
-            Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
-                For i = 0 To r.FieldCount - 1
-                    Dim name = r.GetName(i), t = r.GetFieldType(i)
-                    If name.Equals("DEX_ROW_ID", StringComparison.OrdinalIgnoreCase) Then Continue For
-                    Dim k = Array.FindIndex(pairs, Function(p) TypeOf p Is String AndAlso CStr(p).Equals(name, StringComparison.OrdinalIgnoreCase))
-                    cols.Add(name)
-                    cmd.Parameters.AddWithValue("@p" & cols.Count, If(k >= 0 And k Mod 2 = 0, pairs(k + 1),
-                        If(t Is GetType(String), "", If(t Is GetType(Date), CObj(#1/1/1900#), If(t Is GetType(Byte()), New Byte(3) {}, Convert.ChangeType(0, t))))))
-                Next
-            End Using
-            cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (" &
-                String.Join(", ", cols.Select(Function(x, i) "@p" & (i + 1))) & ")"
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
 
     Private Shared Sub History(seq As Integer, source As String)
         PutRow("SOLRONOR30101", "BACHNUMB", "P8TEST", "BCHSOURC", source, "LNITMSEQ", seq, "Case_Number", "P8TJOB",

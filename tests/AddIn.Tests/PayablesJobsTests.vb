@@ -1,6 +1,5 @@
 ' Tests of 002 PMLite jobs P1 (PayablesHelper.AutoCreateInvoices) and P2 (getNextTempNumber), on rows of their own
 ' (batches and projects I9...). The progress window needs a display.
-Imports System.Data.SqlClient
 Imports PMLite
 Imports Xunit
 
@@ -10,25 +9,6 @@ Public Class PayablesJobsTests
     ' Open work lines: sequence, vendor, project, document, posting status (1 sent to receivables, 2 to payables).
     Private Shared ReadOnly WorkLines As Object()() = {({1, "V1", "A", "D1", 0}), ({2, "V1", "B", "D2", 1}), ({3, "V2", "A", "D3", 0}),
                                                       ({4, "V2", "B", "D3", 0}), ({5, "V2", "B", "D3", 2})}
-
-    ''' <summary>Puts in one company table row: the columns named (name, value, ...), the others blank.</summary>
-    Private Shared Sub PutRow(table As String, ParamArray pairs() As Object)
-        Using c As New SqlConnection(ConnectionString)
-            c.Open()
-            Dim cols As New List(Of String), cmd As New SqlCommand("", c)
-            Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
-                For i = 0 To r.FieldCount - 1
-                    Dim name = r.GetName(i), t = r.GetFieldType(i)
-                    If name.Equals("DEX_ROW_ID", StringComparison.OrdinalIgnoreCase) Then Continue For
-                    Dim k = Array.FindIndex(pairs, Function(p) name.Equals(TryCast(p, String), StringComparison.OrdinalIgnoreCase))
-                    cols.Add(name)
-                    cmd.Parameters.AddWithValue("@" & name, If(k >= 0, pairs(k + 1), If(t Is GetType(String), "", If(t Is GetType(Date), CObj(#1/1/1900#), Convert.ChangeType(0, t)))))
-                Next
-            End Using
-            cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (@" & String.Join(", @", cols) & ")"
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Sql("DELETE FROM dbo.SOLRONOR10101 WHERE BACHNUMB LIKE 'I9%'")

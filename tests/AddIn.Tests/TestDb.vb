@@ -22,16 +22,44 @@ Public Module TestDb
 
     ''' <summary>Runs one statement and returns the first column of the first row (or the row count).</summary>
     Public Function Sql(text As String, ParamArray values() As Object) As Object
-        Using c As New SqlConnection(ConnectionString)
-            c.Open()
-            Using cmd As New SqlCommand(text, c)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                If text.TrimStart().StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then Return cmd.ExecuteScalar()
-                Return cmd.ExecuteNonQuery()
-            End Using
+        Using c = Db(), cmd = Command(c, text, values)
+            If text.TrimStart().StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then Return cmd.ExecuteScalar()
+            Return cmd.ExecuteNonQuery()
         End Using
     End Function
+
+    ''' <summary>An open connection to the stand-in's company database.</summary>
+    Public Function Db() As SqlConnection
+        Dim c As New SqlConnection(ConnectionString)
+        c.Open()
+        Return c
+    End Function
+
+    ''' <summary>A command on C with values as @p0, @p1, ...</summary>
+    Public Function Command(c As SqlConnection, text As String, values() As Object) As SqlCommand
+        Dim cmd As New SqlCommand(text, c)
+        For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
+        Return cmd
+    End Function
+
+    ''' <summary>Puts in one company table row: the columns named (name, value, ...), the others blank, 0 or 1900-01-01.</summary>
+    Public Sub PutRow(table As String, ParamArray pairs() As Object)
+        Using c = Db()
+            Dim cols As New List(Of String), cmd As New SqlCommand("", c)
+            Using r = New SqlCommand("SELECT TOP 0 * FROM dbo." & table, c).ExecuteReader()
+                For i = 0 To r.FieldCount - 1
+                    Dim name = r.GetName(i), t = r.GetFieldType(i)
+                    If name.Equals("DEX_ROW_ID", StringComparison.OrdinalIgnoreCase) Then Continue For
+                    Dim k = Array.FindIndex(pairs, Function(p) name.Equals(TryCast(p, String), StringComparison.OrdinalIgnoreCase))
+                    cols.Add(name)
+                    cmd.Parameters.AddWithValue("@p" & cols.Count, If(k >= 0 And k Mod 2 = 0, pairs(k + 1),
+                        If(t Is GetType(String), "", If(t Is GetType(Date), CObj(#1/1/1900#), If(t Is GetType(Byte()), New Byte(3) {}, Convert.ChangeType(0, t))))))
+                Next
+            End Using
+            cmd.CommandText = "INSERT INTO dbo." & table & " (" & String.Join(", ", cols) & ") VALUES (" &
+                String.Join(", ", cols.Select(Function(x, i) "@p" & (i + 1))) & ")"
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
 
 End Module
