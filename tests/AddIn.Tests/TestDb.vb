@@ -3,6 +3,9 @@
 Imports System.Data.SqlClient
 Imports Microsoft.Win32
 
+' The job tests share one database and the Windows Forms threads of one process: they run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module TestDb
 
     Public Const ConnectionString As String = "Data Source=127.0.0.1,1433;Initial Catalog=TWO;User ID=sa;Password=host"

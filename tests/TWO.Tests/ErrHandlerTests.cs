@@ -9,6 +9,9 @@ using TWO.ErrHandler;
 using TWO.ErrHandler.PAL;
 using Xunit;
 
+// The dialog tests open Windows Forms, which Mono does not run safely beside other test threads: one test at a time.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 public class ErrHandlerTests
 {
     static ErrHandler NewError(int recordType, int number, string msg)
