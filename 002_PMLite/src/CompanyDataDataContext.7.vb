@@ -54,9 +54,9 @@ Partial Class CompanyDataDataContext
     ''' </summary>
     Public Function getNextKeyLineSequenceNumber() As Integer
         Dim exists As Boolean = True
-        Dim seq As Integer = 0
+        Dim seq As Integer = 1
         Dim keys = From k In SOLRONOR_KeysMstrs Select k.LNITMSEQ
-        ' With no key rows the search starts at 0; otherwise the maximum itself is always taken,
+        ' With no key rows the search starts at 1; otherwise the maximum itself is always taken,
         ' so the result is at least max + 1.
         If (keys.Count > 0) Then
             seq = keys.Max
