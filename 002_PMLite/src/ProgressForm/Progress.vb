@@ -1,19 +1,26 @@
+Imports System.Threading
 Imports System.Windows.Forms
 
 Namespace ProgressForm
     ''' <summary>
     ''' A small window that shows Message and a moving bar while a job runs. The caller starts
     ''' Progress on a thread of its own and calls Quit when the job ends; Quit may come before the
-    ''' window is up, and then the window closes as soon as it is shown.
+    ''' window is up, and then the window closes as soon as it is shown. Quit returns once that thread
+    ''' has ended: two windows drawing at once crash Mono's Windows Forms (fontconfig is not thread-safe).
     ''' </summary>
     Public Class Progress
         Private _form As Form
         Private _quit As Boolean
+        Private _thread As Thread
 
         Public Property Message As String
 
         ''' <summary>Shows the window and runs its message loop until Quit closes it.</summary>
         Public Sub Progress()
+            SyncLock Me
+                If _quit Then Return
+                _thread = Thread.CurrentThread
+            End SyncLock
             Try
                 Dim f As New Form With {.Text = "PM Lite", .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False,
                                         .StartPosition = FormStartPosition.CenterScreen, .Width = 360, .Height = 110, .TopMost = True, .ShowInTaskbar = False}
@@ -30,10 +37,12 @@ Namespace ProgressForm
             End Try
         End Sub
 
-        ''' <summary>Closes the window from any thread.</summary>
+        ''' <summary>Closes the window from any other thread and waits for its thread to end.</summary>
         Public Sub Quit()
+            Dim t As Thread
             SyncLock Me
                 _quit = True
+                t = _thread
                 If _form IsNot Nothing AndAlso _form.IsHandleCreated Then
                     Try
                         _form.BeginInvoke(New MethodInvoker(AddressOf _form.Close))
@@ -42,6 +51,7 @@ Namespace ProgressForm
                     End Try
                 End If
             End SyncLock
+            If t IsNot Nothing Then t.Join()
         End Sub
     End Class
 End Namespace
