@@ -400,8 +400,8 @@ Public Class KeysHelper : Implements IDisposable
                     .ConnClass = (ConnCls)
                     .CompanyDataContext = db
                     nRet = db.getNextKeyLineSequenceNumber
-                    ' A zero result becomes 1, so the first record in an empty table gets sequence
-                    ' 1.
+                    ' A zero result becomes 1; with an empty keys table the search already starts
+                    ' at 1.
                     If nRet = 0 Then : nRet = 1 : End If
                 End With
                 db.Connection.Close()

@@ -49,8 +49,8 @@ Partial Public Class batchHelper
                 dfs.ConnClass = Me.ConnCls
                 dfs.CompanyDataContext = db
                 intLinesequence = db.getNextKeyLineSequenceNumber
-                ' A result of 0 is returned as 1, so the first line of a batch gets sequence 1
-                ' rather than 0.
+                ' A result of 0 is returned as 1; with an empty keys table the search already
+                ' starts at 1.
                 If intLinesequence = 0 Then
                     intLinesequence = 1
                 End If
