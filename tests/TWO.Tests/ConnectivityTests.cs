@@ -23,6 +23,7 @@ public class ConnectivityTests
         Assert.Equal("DBHOST,1433", Connectivity.GetDSNs("TESTDSN")[0]);
         var sql = Connectivity.BuildSqlConnection(conn.Server, conn.User, conn.Password, conn.Database);
         Assert.Equal("Data Source=DBHOST,1433;Initial Catalog=TWO;Integrated Security=False;User ID=sa;Password=pw", sql.ConnectionString);
+        Assert.Contains("Password=pw", Connectivity.CreateConnectionString(conn.Server, conn.User, conn.Password, conn.Database, false));
         var loaded = Connectivity.LoadConnStr(sql.ConnectionString, conn.Password, "TWO");
         Assert.Equal(0, loaded.ErrNumber);
         var switched = sql.ConnectionString.ConvertToSecureString().ConnectionStringDBSwitch("DYNAMICS");

@@ -50,6 +50,7 @@ namespace TWO.Data
                 sqlConn.ConnectionString = GetConnectStrFromDsn(dsn, usrID, password);
 
                 sqlConn["Database"] = database.Trim();
+                sqlConn.ConnectionString = sqlConn.ConnectionString.ConvertToSecureString().CreateUnsecureConnectionString();
 
                 if (!string.IsNullOrEmpty(password.ConvertToUnsecureString()) && !string.IsNullOrEmpty(usrID))
                 {
@@ -60,7 +61,6 @@ namespace TWO.Data
 
                 sqlConn["Persist Security Info"] = false;
                 sqlConn["Application Name"] = Assembly.GetExecutingAssembly().GetName().Name;
-                sqlConn.ConnectionString = sqlConn.ConnectionString.ConvertToSecureString().CreateUnsecureConnectionString();
                 if (string.IsNullOrEmpty(password.ConvertToUnsecureString()))
                 {
                     connClass.SecuredConnectionString = (sqlConn.ConnectionString + ";Integrated Security=SSPI").ConvertToSecureString();
@@ -103,7 +103,7 @@ namespace TWO.Data
             }
             catch (Exception e)
             {
-                connClass.ConnStr = connClass.SecuredConnectionString.CreateUnsecureConnectionString();
+                connClass.ConnStr = connClass.SecuredConnectionString != null ? connClass.SecuredConnectionString.CreateUnsecureConnectionString() : null;
                 connClass.ErrMessage = e.Message + " connStr=: " + connClass.ConnStr;
                 connClass.ErrNumber = 2;
                 connClass.ConnStr = null;
@@ -175,7 +175,7 @@ namespace TWO.Data
             }
             catch (Exception e)
             {
-                connClass.ConnStr = connClass.SecuredConnectionString.CreateUnsecureConnectionString();
+                connClass.ConnStr = connClass.SecuredConnectionString != null ? connClass.SecuredConnectionString.CreateUnsecureConnectionString() : null;
                 connClass.ErrMessage = e.Message + " connStr=: " + connClass.ConnStr;
                 connClass.ErrNumber = 2;
                 connClass.ConnStr = null;
