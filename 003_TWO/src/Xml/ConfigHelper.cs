@@ -836,7 +836,7 @@ namespace TWO.Xml
 
             }
             else
-                return Security.ConvertToUnsecureString(Security.ReturnDecryptedPassword(xml.Descendants(parent).Descendants(attribute).SingleOrDefault().Value));
+                return Security.ConvertToUnsecureString(Security.ReturnDecryptedPassword(xml.Elements(parent).Attributes(attribute).SingleOrDefault().Value));
         }
 
         /// <summary>
