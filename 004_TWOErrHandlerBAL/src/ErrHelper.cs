@@ -118,6 +118,13 @@ namespace TWO.ErrHandler.BAL
                 WriteLog(myErr);
                 return string.Empty;
             }
+            catch (DirectoryNotFoundException)
+            {
+                ErrHelper.Init(myErr.ErrLogLocation);
+                HandleError(ref myErr);
+                WriteLog(myErr);
+                return string.Empty;
+            }
             catch (FileNotFoundException)
             {//Try to recreate file.... are we getting paranoid?
                 try
@@ -160,6 +167,15 @@ namespace TWO.ErrHandler.BAL
                 WriteLog(myErr);
                 return string.Empty;
             }
+            catch (DirectoryNotFoundException)
+            {
+                ErrHelper.Init(myErr.ErrLogLocation);
+                MyXmlCreateXmlIfXmlIsNull(ref myErr);
+                if (handleError)
+                    HandleError(ref myErr);
+                WriteLog(myErr);
+                return string.Empty;
+            }
             catch (FileNotFoundException)
             {
                 try
@@ -194,7 +210,7 @@ namespace TWO.ErrHandler.BAL
                 var newMsg = new XElement("Error", new XElement("ErrMsg", msg.Trim()), new XElement("Time", DateTime.Now.TimeOfDay.ToString()), new XElement("Date", DateTime.Now.ToString()));
                 myErr.MyXml.Root.Add(newMsg);
                 myErr.MyXml.Save(logFile);
-                throw new System.Exception("Success");
+                return null;
             }
             catch (FileNotFoundException)
             {//Try to recreate file.... are we getting paranoid?
@@ -205,7 +221,7 @@ namespace TWO.ErrHandler.BAL
                     var newMsg = new XElement("Error", new XElement("ErrMsg", msg.Trim()), new XElement("Time", DateTime.Now.TimeOfDay.ToString()), new XElement("Date", DateTime.Now.ToString()));
                     myErr.MyXml.Root.Add(newMsg);
                     myErr.MyXml.Save(logFile);
-                    throw new System.Exception("Success");
+                    return null;
                 }
                 catch (System.Exception)
                 {

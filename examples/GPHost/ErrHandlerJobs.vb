@@ -26,12 +26,8 @@ Public Module ErrHandlerJobs
         Console.WriteLine("SetErrStatus: clone " & s.ErrNumber & " """ & s.ErrMsg & """, original " & e.ErrNumber & " """ & e.ErrMsg & """")
 
         Dim debugLog = Path.Combine(Path.GetDirectoryName(e.ErrLogLocation), "Debug.xml")
-        Try
-            e.DebugLogWrite("E1 done", debugLog)
-        Catch ex As Exception
-            ' DebugLogWrite reports success by throwing Exception("Success").
-            Console.WriteLine("DebugLogWrite: " & ex.Message)
-        End Try
+        Dim r As Exception = e.DebugLogWrite("E1 done", debugLog)
+        Console.WriteLine("DebugLogWrite = " & If(r Is Nothing, "Nothing", r.Message))
         Console.WriteLine("== " & debugLog)
         Console.WriteLine(File.ReadAllText(debugLog))
         Console.WriteLine("== " & e.ErrLogLocation)

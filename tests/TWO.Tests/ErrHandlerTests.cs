@@ -47,7 +47,17 @@ public class ErrHandlerTests
         Assert.Equal(new[] { "Vendor not found", "Duplicate voucher" }, groups[0].Elements("Error").Select(x => (string)x.Element("ErrMsg")));
         var error = groups[1].Element("Error");
         Assert.Equal("4|VCH-1|3|PM10000", string.Join("|", (string)error.Element("ErrorNumber"), (string)error.Element("DataCode"), (string)error.Element("RecordNumber"), (string)groups[1].Attribute("Data")));
-        Assert.Equal("Success", Assert.Throws<Exception>(() => e.DebugLogWrite("done", Path.GetTempFileName() + ".xml")).Message);
+        Assert.Null(e.DebugLogWrite("done", Path.GetTempFileName() + ".xml"));
+    }
+
+    [Fact]
+    public void E1_AMissingLogFolderIsMadeAgain()
+    {
+        var e = NewError(1, 90, "Vendor not found");
+        var folder = Path.GetDirectoryName(e.ErrLogLocation);
+        if (Directory.Exists(folder)) Directory.Delete(folder, true);
+        e.GPAppendError(e, true);
+        Assert.Equal("Vendor not found", (string)XDocument.Load(e.ErrLogLocation).Root.Element("RecordType").Element("Error").Element("ErrMsg"));
     }
 
     [Fact]
