@@ -354,7 +354,7 @@ Public Class ErrHandler
                 .MyXml = MyNewXml
                 HandleError(myErr)
                 writeErrLog(.MyXml)
-            Catch ex2 As System.IO.FileNotFoundException
+            Catch ex2 As Exception When TypeOf ex2 Is System.IO.FileNotFoundException OrElse TypeOf ex2 Is System.IO.DirectoryNotFoundException
                 Try
                     init()
                     ' Load failed, so MyXml still holds the document checked above, and any
@@ -398,7 +398,7 @@ Public Class ErrHandler
 
                 writeErrLog(.MyXml)
 
-            Catch ex2 As System.IO.FileNotFoundException
+            Catch ex2 As Exception When TypeOf ex2 Is System.IO.FileNotFoundException OrElse TypeOf ex2 Is System.IO.DirectoryNotFoundException
                 Try
                     init()
                     myXmlCreateIfXmlIsNull(myErr)

@@ -33,6 +33,14 @@ Public Class AlsaZoTests
     End Sub
 
     <Fact>
+    Public Sub A1_AMissingLogFolderIsMadeAgain()
+        Dim folder = Path.GetDirectoryName(ErrHandler.ErrLogLocation)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Assert.Equal("", ErrHandler.AppendError(NewError(1, 7, "first")))
+        Assert.Equal("first", XDocument.Load(ErrHandler.ErrLogLocation).Root.Element("RecordType").Element("Error").Element("ErrMsg").Value)
+    End Sub
+
+    <Fact>
     Public Sub DebugLogWrite_ReturnsSuccessWhenItCreatesTheFileAndNothingWhenItAppends()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
         Try
