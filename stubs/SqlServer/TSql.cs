@@ -1,5 +1,5 @@
 // Part of the SQL Server stand-in (see Program.cs): rewrites T-SQL to PostgreSQL, only as far as the SQL
-// this project sends needs it: what LINQ to SQL generates, the raw SQL in 002_PMLite, what SqlClient sends
+// this project sends needs it: what LINQ to SQL generates, the raw SQL in PMLite, what SqlClient sends
 // by itself, and the schema script (CREATE DATABASE / USE / CREATE TABLE).
 using System.Text;
 

@@ -1,7 +1,7 @@
 // Stand-in for the host's document service libraries, Microsoft.Dynamics.GP.eConnect (the service
 // client, next-number service and faults) and Microsoft.Dynamics.GP.eConnect.Serialization (the
 // document classes serialized into the request XML), which can't be had here. Only the types and
-// members 002_PMLite uses, so that its posting classes compile; no job reaches them. The document
+// members PMLite uses, so that its posting classes compile; no job reaches them. The document
 // classes are plain property bags (cloneGPObj copies them by reflection; XmlSerializer writes
 // them). The host's document service itself is not rebuilt: every call to it throws
 // NotSupportedException.

@@ -1,4 +1,4 @@
-' Tests of 005 alsaZo: the XML error log (A1), DebugLogWrite, createTempDir and the report viewer (A2).
+' Tests of alsaZo: the XML error log (A1), DebugLogWrite, createTempDir and the report viewer (A2).
 Imports System.IO
 Imports System.Windows.Forms
 Imports alsaZo

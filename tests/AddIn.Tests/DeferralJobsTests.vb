@@ -1,4 +1,4 @@
-' Tests of 002 PMLite jobs P6 to P10 (PMDeferralHelper): voucher and sales document job lines, deferrals, sales
+' Tests of PMLite jobs P6 to P10 (PMDeferralHelper): voucher and sales document job lines, deferrals, sales
 ' distributions and the queries, on rows of their own (documents P10T...). The progress window needs a display.
 Imports System.Globalization
 Imports PMLite

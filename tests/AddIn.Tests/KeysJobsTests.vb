@@ -1,4 +1,4 @@
-' Tests of 002 PMLite jobs P3 (keys records), P4 (voucher headers and lines), P5 (history attributes and
+' Tests of PMLite jobs P3 (keys records), P4 (voucher headers and lines), P5 (history attributes and
 ' inquiry lines) and P11 (one voucher line through TALROTOHelper), on rows of their own (documents P8T...).
 Imports PMLite
 Imports Xunit

@@ -1,4 +1,4 @@
-' Tests of 002 PMLite jobs P1 (PayablesHelper.AutoCreateInvoices) and P2 (getNextTempNumber), on rows of their own
+' Tests of PMLite jobs P1 (PayablesHelper.AutoCreateInvoices) and P2 (getNextTempNumber), on rows of their own
 ' (batches and projects I9...). The progress window needs a display.
 Imports PMLite
 Imports Xunit

@@ -1,4 +1,4 @@
-' Tests of 001 ECRViewer2010: the mail options of a report export (M1).
+' Tests of ECRViewer2010: the mail options of a report export (M1).
 Imports CrystalDecisions.Shared
 Imports ECRViewer2010
 Imports Xunit

@@ -1,6 +1,6 @@
 -- The host's SQL Server databases as the jobs use them: the company database TWO with every table
 -- that the PM Lite jobs read or write, and the system database DYNAMICS with the tables the code names.
--- Columns are typed as the LINQ to SQL mappings' DbType says (002_PMLite/src/*.vb); DEX_ROW_ID is the
+-- Columns are typed as the LINQ to SQL mappings' DbType says (PMLite/src/*.vb); DEX_ROW_ID is the
 -- identity column of every table. No rows: tests and tries put in their own.
 -- The SQL Server stand-in (stubs/SqlServer) runs this script on start and creates the tables it lacks.
 CREATE DATABASE TWO
