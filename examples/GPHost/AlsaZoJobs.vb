@@ -1,4 +1,4 @@
-' The alsaZo (005) jobs of PLAN.md: A1 the XML error log, A2 the error report in the CRViewer form,
+' The alsaZo jobs: A1 the XML error log, A2 the error report in the CRViewer form,
 ' A3 opening the log file. The classes are created by ProgId and called late-bound, as the host does.
 Imports System.IO
 Imports System.Windows.Forms

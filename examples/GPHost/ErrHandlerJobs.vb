@@ -1,4 +1,4 @@
-' The TWO.ErrHandler (004) jobs of PLAN.md: E1 the XML error log, E2 the error report dialog,
+' The TWO.ErrHandler jobs: E1 the XML error log, E2 the error report dialog,
 ' E3 opening the log file. The class is created by ProgId and called late-bound, as the host does.
 Imports System.IO
 Imports System.Windows.Forms

@@ -1,4 +1,4 @@
-' The ECRViewer2010 (001) job of PLAN.md: M1 the mail options of a report export.
+' The ECRViewer2010 job: M1 the mail options of a report export.
 
 Public Module MailJobs
 

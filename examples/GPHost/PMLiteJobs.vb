@@ -1,4 +1,4 @@
-' PM Lite (002) jobs of the host stand-in. P0 creates each class the host calls, by its ProgId.
+' PM Lite jobs of the host stand-in. P0 creates each class the host calls, by its ProgId.
 Public Module PMLiteJobs
 
     ''' <summary>P0: creates each PM Lite class the host calls, by ProgId, and prints its type.</summary>

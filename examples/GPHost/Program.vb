@@ -1,7 +1,7 @@
 ' The accounting host's part and no more: settings, the ODBC DSN, the host's connection,
 ' CreateObject by ProgId, plain SQL on the host's database for the jobs' sample rows, one job named on the command line,
 ' and what came back printed.
-' Each job is a Public Sub of a module in this program, named as in PLAN.md (T1, E1, P3, ...),
+' Each job is a Public Sub of a module in this program, named as in the README's job table (T1, E1, P3, ...),
 ' taking the remaining command-line arguments.
 Imports System.Configuration
 Imports System.Data.SqlClient

@@ -1,4 +1,4 @@
-' The SQL Server job of PLAN.md: T5 lists the databases on the host's SQL Server (the stand-in in stubs/SqlServer).
+' The SQL Server job: T5 lists the databases on the host's SQL Server (the stand-in in stubs/SqlServer).
 
 Public Module SqlJobs
 

@@ -1,4 +1,4 @@
-' The TWO (003) jobs of PLAN.md: T1 config values, T2 config nodes, T3 connection strings,
+' The TWO jobs: T1 config values, T2 config nodes, T3 connection strings,
 ' T4 ODBC data sources, T6 LINQ helpers. The config jobs take FILE CLIENT VERSION first.
 Imports System.IO
 Imports System.Transactions

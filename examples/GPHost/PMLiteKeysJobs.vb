@@ -1,4 +1,4 @@
-' PM Lite (002) jobs P3, P4, P5 and P11 of the host stand-in: keys records, voucher headers and lines,
+' PM Lite jobs P3, P4, P5 and P11 of the host stand-in: keys records, voucher headers and lines,
 ' history attributes and inquiry lines, one voucher line through the COM properties. "seed" first puts in
 ' the sample rows a job reads (documents starting with P8), so that the job shows on rows of its own.
 

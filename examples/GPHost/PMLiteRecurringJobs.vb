@@ -1,4 +1,4 @@
-' PM Lite (002) job P12 of PLAN.md: recurring sales documents (sopRecurringHelper, SopEconnect).
+' PM Lite job P12: recurring sales documents (sopRecurringHelper, SopEconnect).
 
 Public Module PMLiteRecurringJobs
 

@@ -1,4 +1,4 @@
-' PM Lite (002) payables jobs of PLAN.md: P1 draft payables invoices from open work-in-process lines,
+' PM Lite payables jobs: P1 draft payables invoices from open work-in-process lines,
 ' P2 the next temporary invoice number. "seed" puts in sample rows first.
 Public Module PMLitePayablesJobs
 

@@ -1,4 +1,4 @@
-' PM Lite (002) jobs P6-P10 of PLAN.md (PMDeferralHelper): voucher and sales document job lines, deferrals, sales
+' PM Lite jobs P6-P10 (PMDeferralHelper): voucher and sales document job lines, deferrals, sales
 ' distributions. NAME=VALUE arguments set the helper's properties; "seed" first puts in sample rows for the document
 ' named by VoucherNumber (SOP number for P7-P9) and ProjectNumber, replacing what it held.
 Imports System.Globalization
