@@ -20,11 +20,11 @@ Public Class ErrHandler
     ''' </summary>
     Public Shared ReadOnly Property ErrLogLocation() As String
         Get
-            Dim nLn As System.Reflection.Assembly
-            nLn = System.Reflection.Assembly.GetExecutingAssembly
-            Dim strExePath As String = System.IO.Path.GetDirectoryName(nLn.Location)
-            strExePath = strExePath & "\" & My.Application.Info.ProductName
-            Return System.IO.Path.Combine(strExePath, My.Resources.xmlErrorLog)
+            Dim asm As System.Reflection.Assembly
+            asm = System.Reflection.Assembly.GetExecutingAssembly
+            Dim logDir As String = System.IO.Path.GetDirectoryName(asm.Location)
+            logDir = logDir & "\" & My.Application.Info.ProductName
+            Return System.IO.Path.Combine(logDir, My.Resources.xmlErrorLog)
         End Get
     End Property
 
@@ -140,13 +140,13 @@ Public Class ErrHandler
     ''' Starts a fresh log by deleting the existing file. It does nothing if the file is absent.
     ''' </summary>
     Public Shared Sub init()
-        Dim strDir12 As String
+        Dim logFile As String
 
-        strDir12 = ErrLogLocation
-        Dim fs2 As Microsoft.VisualBasic.MyServices.FileSystemProxy
-        fs2 = My.Computer.FileSystem
-        If (fs2.FileExists(strDir12)) Then
-            fs2.DeleteFile(strDir12)
+        logFile = ErrLogLocation
+        Dim fs As Microsoft.VisualBasic.MyServices.FileSystemProxy
+        fs = My.Computer.FileSystem
+        If (fs.FileExists(logFile)) Then
+            fs.DeleteFile(logFile)
         End If
 
     End Sub
@@ -196,24 +196,24 @@ Public Class ErrHandler
     Public Shared Function createTempDir() As String
         'returns the path upon success, ErrCode upon failure
 
-        Dim strDir34 As String
+        Dim logFile As String
 
-        Dim fs34 As Microsoft.VisualBasic.MyServices.FileSystemProxy
+        Dim fs As Microsoft.VisualBasic.MyServices.FileSystemProxy
 
-        fs34 = My.Computer.FileSystem
+        fs = My.Computer.FileSystem
 
-        strDir34 = ErrLogLocation
+        logFile = ErrLogLocation
 
-        If (fs34.DirectoryExists(IO.Path.GetDirectoryName(strDir34))) <> True Then
+        If (fs.DirectoryExists(IO.Path.GetDirectoryName(logFile))) <> True Then
 
             Try
-                fs34.CreateDirectory(IO.Path.GetDirectoryName(strDir34))
-                Return strDir34
+                fs.CreateDirectory(IO.Path.GetDirectoryName(logFile))
+                Return logFile
             Catch ex As Exception
                 Return Err.Number
             End Try
         Else
-            Return strDir34
+            Return logFile
         End If
 
 
@@ -223,20 +223,16 @@ Public Class ErrHandler
     ''' </summary>
     Public Shared Function createTempDir(ByVal nDirectory) As String
         'returns the path upon success, ErrCode upon failure
-        Dim strDir34 As Object
-
-        strDir34 = nDirectory
-
-        If (My.Computer.FileSystem.DirectoryExists(IO.Path.GetDirectoryName(strDir34))) <> True Then
+        If (My.Computer.FileSystem.DirectoryExists(IO.Path.GetDirectoryName(nDirectory))) <> True Then
 
             Try
-                My.Computer.FileSystem.CreateDirectory(IO.Path.GetDirectoryName(strDir34))
-                Return strDir34
+                My.Computer.FileSystem.CreateDirectory(IO.Path.GetDirectoryName(nDirectory))
+                Return nDirectory
             Catch ex As Exception
                 Return Err.Number
             End Try
         Else
-            Return strDir34
+            Return nDirectory
         End If
 
 
@@ -286,8 +282,8 @@ Public Class ErrHandler
             End Try
 
             ' Create an IEnumerable(Of XElement) to hold the query.
-            Dim q1 = From RecordType10 In .MyXml.Descendants(RecordType)
-                 Where RecordType10.Attribute(ID) = .RecordType.ToString
+            Dim q1 = From recordTypeElement In .MyXml.Descendants(RecordType)
+                 Where recordTypeElement.Attribute(ID) = .RecordType.ToString
 
             ' If the record type is not found, enter it.
             If q1.Count() = 0 Then
@@ -321,8 +317,8 @@ Public Class ErrHandler
 
             ' The query is run again so it finds a group added just above. If several groups share
             ' the ID, each one gets a copy of the element.
-            Dim q2 = From RecordType20 In .MyXml.Descendants(RecordType)
-                 Where RecordType20.Attribute(ID) = .RecordType.ToString
+            Dim q2 = From recordTypeElement In .MyXml.Descendants(RecordType)
+                 Where recordTypeElement.Attribute(ID) = .RecordType.ToString
             For Each x In q2
                 x.Add(ErrElement)
 
@@ -503,8 +499,8 @@ Public Class ErrHandler
         Dim errlog As String
         Try
             ' The save is skipped only when an empty string comes back.
-            Dim xx = createTempDir()
-            If Not String.IsNullOrEmpty(xx) Then
+            Dim tempDir = createTempDir()
+            If Not String.IsNullOrEmpty(tempDir) Then
                 errlog = ErrLogLocation
                 myXml.Save(errlog)
             End If
@@ -519,9 +515,9 @@ Public Class ErrHandler
     ''' Shows the report with its own data source. The overload below binds the XML file passed in.
     ''' </summary>
     Public Shared Sub ShowErrorReport()
-        Dim CRV4 As New CRViewer
-        CRV4.Reportsource = New XmlImportErrorLog
-        CRV4.rptShow()
+        Dim CRv As New CRViewer
+        CRv.Reportsource = New XmlImportErrorLog
+        CRv.rptShow()
 
 
     End Sub
@@ -533,13 +529,13 @@ Public Class ErrHandler
 
 
         'read the xml file into a dataset
-        Dim ds2 As New System.Data.DataSet
+        Dim ds As New System.Data.DataSet
         ' ReadXml turns each repeated element name into a table for the report.
-        ds2.ReadXml(XmlDataLocation)
+        ds.ReadXml(XmlDataLocation)
 
 
         'load the viewer
-        CrXmlImportErrorLog.SetDataSource(ds2)
+        CrXmlImportErrorLog.SetDataSource(ds)
         CRv.CrystalReportViewer1.ReportSource = CrXmlImportErrorLog
         CRv.Show()
         CRv.Refresh()
