@@ -44,8 +44,6 @@ namespace TWO.Data
 
             try
             {
-                var db = dbObj;
-
                 var sqlConn = new SqlConnectionStringBuilder();
                 sqlConn.ConnectionString = GetConnectStrFromDsn(dsn, usrID, password);
 
@@ -72,13 +70,13 @@ namespace TWO.Data
                 {
                     try
                     {
-                        db.Connection.ConnectionString = connClass.SecuredConnectionString.ConvertToUnsecureString();
-                        db.Connection.Open();
-                        db.Connection.ChangeDatabase(database.Trim());
+                        dbObj.Connection.ConnectionString = connClass.SecuredConnectionString.ConvertToUnsecureString();
+                        dbObj.Connection.Open();
+                        dbObj.Connection.ChangeDatabase(database.Trim());
                         connClass.Database = database.Trim();
                         connClass.ErrMessage = "Success";
                         connClass.ErrNumber = 0;
-                        db.Connection.Close();
+                        dbObj.Connection.Close();
                         connClass.ConnStr = connClass.SecuredConnectionString.CreateUnsecureConnectionString();
                         return connClass;
                     }
@@ -247,8 +245,7 @@ namespace TWO.Data
                 var newConnString = new SqlConnectionStringBuilder();
                 var sqlConnString = new SqlConnectionStringBuilder();
 
-                var connCls = new ConnClass();
-                connCls = DSNtoConnClass(datasource, userid, password, catelog);
+                var connCls = DSNtoConnClass(datasource, userid, password, catelog);
 
                 if (protectPassword)
                     newConnString.ConnectionString = GetConnectStrFromDsn(datasource, userid, password, catelog, false);
@@ -317,7 +314,6 @@ namespace TWO.Data
 
         public static IEnumerable<string> GetDSNServer(RegistryKey rootKey, string dsn, string subKeyRoot)
         {
-            string result;
             var subKey = rootKey.OpenSubKey(subKeyRoot);
             if (subKey != null)
             {
@@ -335,8 +331,7 @@ namespace TWO.Data
                             if (valueName == "Server")
                             {
                                 var valueData = key.GetValue(valueName, "").ToString();
-                                result = valueData.ToUpper().Trim();
-                                yield return result;
+                                yield return valueData.ToUpper().Trim();
                             }
                         }
                     }

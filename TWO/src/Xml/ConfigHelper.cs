@@ -551,8 +551,7 @@ namespace TWO.Xml
                     {
                         XDocument configfile = XDocument.Load(configInfo.ConfigFile);
 
-                        IEnumerable<XElement> element = configfile.Root.XPathSelectElements(xPression);
-                        return element;
+                        return configfile.Root.XPathSelectElements(xPression);
                     }
                     catch (NullReferenceException)
                     {
@@ -769,7 +768,7 @@ namespace TWO.Xml
                         if (element != null)
                         {
                             if (encrypted)
-                                return Security.ConvertToUnsecureString(Security.ReturnDecryptedPassword(element.Value.ToString().Trim()));
+                                return Security.ConvertToUnsecureString(Security.ReturnDecryptedPassword(element.Value.Trim()));
                             else
                                 return element.Value;
                         }
