@@ -63,7 +63,7 @@ Partial Public Class SopEconnect
     )
         Dim myxdoc As XDocument
         Dim batches As IQueryable(Of TWO_Recurring_Batch_TEMP)
-        Dim SOLRONOR_KeysMstr_qry As IQueryable(Of SOP10102)
+        Dim SOP10102_qry As IQueryable(Of SOP10102)
 
         Dim SOP30200_qry As IQueryable(Of SOP30200)
         Dim SOP30300_qry As IQueryable(Of SOP30300)
@@ -119,7 +119,7 @@ Partial Public Class SopEconnect
                            And SOPTYPE Equals l.SOPTYPE
                             Select l)
 
-            SOLRONOR_KeysMstr_qry = (From h In SOP30200_qry
+            SOP10102_qry = (From h In SOP30200_qry
                                 Select h.SOPNUMBE, h.SOPTYPE
                                 Join d In CompanyDataContext.SOP10102s _
                                On SOPNUMBE Equals d.SOPNUMBE _

@@ -64,8 +64,8 @@ Namespace SOP
                     Using lTwoConnection As TWO.Connection.Connection = ConnCls.Clone
 
                         CompanyDataContext = New CompanyDataDataContext
-                        Using lCompanyDataContext1 = CompanyDataContext
-                            lTwoConnection.dbConnect(lCompanyDataContext1)
+                        Using lCompanyDataContext = CompanyDataContext
+                            lTwoConnection.dbConnect(lCompanyDataContext)
                             Dim hdr As IEnumerable(Of SOP30200)
                             Dim lines As IEnumerable(Of SOP30300)
                             ' Headers and lines are read with dirty reads and turned into lists
@@ -74,10 +74,10 @@ Namespace SOP
                             Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Required, New Transactions.TransactionOptions With {
                                                                              .IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                                 hdr =
-                                           (From p In lCompanyDataContext1.getSOPHistHeaders(
+                                           (From p In lCompanyDataContext.getSOPHistHeaders(
                                              nSopNumber.Trim, nSopType)).ToList
                                 lines =
-                                    (From p In lCompanyDataContext1.getSOPHistLineItem(
+                                    (From p In lCompanyDataContext.getSOPHistLineItem(
                                       nSopNumber.Trim, nSopType)).ToList
                             End Using
                             ' The copy and the delete share this default scope. Any exception
@@ -91,7 +91,7 @@ Namespace SOP
                                 ' vouchers to history and then deletes them, nonzero only deletes
                                 ' them. SingleOrDefault expects at most one history header for the
                                 ' number and type, and throws when there are two.
-                                If lCompanyDataContext1.existsTALROTOHeader(nSopNumber.Trim, nSopType) AndAlso
+                                If lCompanyDataContext.existsTALROTOHeader(nSopNumber.Trim, nSopType) AndAlso
                                         hdr.SingleOrDefault.VOIDSTTS = 0 Then
                                     lCaptureWELVOVEXSeqNumbers =
                                         moveRLJCSOPTransactionsToHistory(nSopNumber.Trim, nSopType,
@@ -102,7 +102,7 @@ Namespace SOP
                                     If lCaptureWELVOVEXSeqNumbers.Count <> 0 Then
                                         deleteTALROTOTransaction(nSopNumber.Trim, nSopType)
                                     End If
-                                ElseIf lCompanyDataContext1.existsTALROTOHeader(nSopNumber.Trim, nSopType) AndAlso
+                                ElseIf lCompanyDataContext.existsTALROTOHeader(nSopNumber.Trim, nSopType) AndAlso
                                         hdr.SingleOrDefault.VOIDSTTS <> 0 Then
                                     deleteTALROTOTransaction(nSopNumber.Trim, nSopType)
                                 Else

@@ -423,14 +423,14 @@ Class processInventory
                 'step: 2 -------------------------------------
                 'Create the TALROTO records for the transferred lines
                 'and map the GP line sequence to the TALROTO line sequence.
-                Dim dictWelvovexLineSeqToGPLineSeq As New Dictionary(Of Integer, Integer)
+                Dim dictGPLineSeqToWelvovexLineSeq As New Dictionary(Of Integer, Integer)
                 Dim retInt As Integer = 0
 
 
                 Using trxscope As New Transactions.TransactionScope()
 
                     Try
-                        dictWelvovexLineSeqToGPLineSeq.Clear()
+                        dictGPLineSeqToWelvovexLineSeq.Clear()
 
                         If qBatchDateBillType.Count <> 0 Then
 
@@ -456,7 +456,7 @@ Class processInventory
                                                                           nMyErrCls,
                                                                           PMLite.myTypes.CalledByTypes.InventoryTransactions)
 
-                                        dictWelvovexLineSeqToGPLineSeq.Add(CInt(xLineElementL.Descendants(GPLineSeq_xName).Value), retInt)
+                                        dictGPLineSeqToWelvovexLineSeq.Add(CInt(xLineElementL.Descendants(GPLineSeq_xName).Value), retInt)
                                     Next
 
                                 Next
@@ -500,7 +500,7 @@ Class processInventory
                                         ' Item throws KeyNotFoundException if step 2 did not
                                         ' record this GP sequence, so this loop and step 2 must
                                         ' walk the same Batch and Line elements.
-                                        .LNITMSEQ = dictWelvovexLineSeqToGPLineSeq.Item(CInt(xLineElementL.Descendants(GPLineSeq_xName).Value))
+                                        .LNITMSEQ = dictGPLineSeqToWelvovexLineSeq.Item(CInt(xLineElementL.Descendants(GPLineSeq_xName).Value))
                                     End With
                                     talrotoVouchersMaintained.Add(detX)
 

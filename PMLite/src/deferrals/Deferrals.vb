@@ -947,22 +947,22 @@ Namespace deferrals
                         ' Only purchase-type rows carry a split quantity; every other type is
                         ' written with a quantity of 1.
                         If getSOPRLJCSequenceFromGPDistributionType(nDistributions.GPDistributionRecord.DISTTYPE) = TalrotoSequenceTypes.PMPurchase Then
-                            Dim tempdecimal As Decimal = 0
-                            Dim tempint As Integer = 0
-                            Dim distamount As Decimal = 0
+                            Dim lineAmount As Decimal = 0
+                            Dim lineSequence As Integer = 0
+                            Dim lineQuantity As Decimal = 0
                             ' Three cases fill the amount, line sequence and quantity. No line
                             ' info means a plain non-deferred line. Line info with a nonzero
                             ' remaining amount means the non-deferred remainder of a deferred
                             ' line. Anything else is one deferral row of a deferred line.
                             If IsNothing(nDeferralInfo) Then
-                                tempdecimal = nNonDeferredAmount
-                                tempint = nTALROTOTrxClass.Record.LNITMSEQ
-                                distamount = nTALROTOTrxClass.Record.QUANTITY
+                                lineAmount = nNonDeferredAmount
+                                lineSequence = nTALROTOTrxClass.Record.LNITMSEQ
+                                lineQuantity = nTALROTOTrxClass.Record.QUANTITY
                             ElseIf Not IsNothing(nDeferralInfo) AndAlso nNonDeferredAmount <> 0 Then
                                 'There is a remaining non deferred amount, so use this algorithm to grab
                                 'the remaining amount.
-                                tempdecimal = nNonDeferredAmount
-                                tempint = nDeferralInfo.LineItemSequence
+                                lineAmount = nNonDeferredAmount
+                                lineSequence = nDeferralInfo.LineItemSequence
                                 ' CMPNTSEQ = 0 selects the line's own row rather than its
                                 ' component rows. With no such row, decplaces is 0, and the -1
                                 ' places passed on make Math.Round throw
@@ -972,15 +972,15 @@ Namespace deferrals
                                 ' quantity shares and absorbs the rounding. Quantity 10 with 2
                                 ' deferrals at 2 places gives 3.33 to each deferred line and 3.34
                                 ' here.
-                                distamount = RoundSolution(nDeferralInfo.Quantity, nDeferralInfo.DeferralCount + 1, decplaces - 1)
+                                lineQuantity = RoundSolution(nDeferralInfo.Quantity, nDeferralInfo.DeferralCount + 1, decplaces - 1)
                             Else 'deferred item.
                                 ' lineitemcnt counts the deferral rows of this line so the last
                                 ' one can be recognised.
                                 lineitemcnt += 1
                                 ' TRXAMNT exists only on deferral rows, so this branch needs
                                 ' MyDists to come from getDeferrals.
-                                tempdecimal = gpline.TRXAMNT
-                                tempint = nDeferralInfo.LineItemSequence
+                                lineAmount = gpline.TRXAMNT
+                                lineSequence = nDeferralInfo.LineItemSequence
                                 Dim decplaces As Short = (From SOPItem In pdb.getSOPLineItem(nSopHeader.SOPNumber.Trim, nSopHeader.SopType) Where SOPItem.LNITMSEQ = nDeferralInfo.LineItemSequence And SOPItem.CMPNTSEQ = 0 Select SOPItem.DECPLQTY).SingleOrDefault
                                 Dim TotalDivisor As Decimal = 0
                                 'determine if this is the very last item
@@ -993,12 +993,12 @@ Namespace deferrals
                                 ' closing share. Quantity 10 over 3 deferrals at 2 places gives
                                 ' 3.33, 3.33 and 3.34.
                                 If lineitemcnt = TotalDivisor Then
-                                    distamount = RoundSolution(nDeferralInfo.Quantity, TotalDivisor, decplaces - 1)
+                                    lineQuantity = RoundSolution(nDeferralInfo.Quantity, TotalDivisor, decplaces - 1)
                                 Else
                                     ' The quantity is rounded to one place fewer than DECPLQTY
                                     ' holds, the same offset used with DECPLCUR in
                                     ' createSOPDistribution.
-                                    distamount = Math.Round(nDeferralInfo.Quantity / TotalDivisor, decplaces - 1, MidpointRounding.AwayFromZero)
+                                    lineQuantity = Math.Round(nDeferralInfo.Quantity / TotalDivisor, decplaces - 1, MidpointRounding.AwayFromZero)
                                 End If
 
                             End If
@@ -1007,7 +1007,7 @@ Namespace deferrals
                                 .CNTRLTYP = Keymaster.CNTRLTYP
                                 .CALLEDBY = nSopHeader.CalledBy
                                 .Billing_Type = nTALROTOTrxClass.Record.Billing_Type
-                                .SEQNUMBR = tempint
+                                .SEQNUMBR = lineSequence
                                 .DSTSQNUM = nDistributions.GPDistributionRecord.SEQNUMBR
                                 .LNITMSEQ = CInt(NextNumberSolver.GetNextTALROTOVoucherLineSequenceNumber(nSopHeader))
                                 .VNDDOCNM = nTALROTOTrxClass.Record.VNDDOCNM.Trim
@@ -1019,9 +1019,9 @@ Namespace deferrals
                                 .NONINVEN = nTALROTOTrxClass.Record.NONINVEN
                                 .Billing_Code = nTALROTOTrxClass.Record.Billing_Code.Trim
                                 .DSCRIPTN = nTALROTOTrxClass.Record.DSCRIPTN.Trim
-                                .AMNTOPST = tempdecimal
+                                .AMNTOPST = lineAmount
                                 '96.2.3.5
-                                .QUANTITY = distamount
+                                .QUANTITY = lineQuantity
 
                                 If DeferralProductInstalled AndAlso nUseDeferrals Then
                                     .ACTINDX = nDistributions.DeferalDistHeaderRecord.ACTINDX
@@ -1045,13 +1045,13 @@ Namespace deferrals
                             End With
 
                         Else
-                            Dim QuantityMultiplier As Short = 1
+                            Dim AmountMultiplier As Short = 1
                             ' Trade discount and tax amounts have their sign reversed. A tax
                             ' credit of 8.00 becomes -8.00 after the credit negation and 8.00
                             ' after this multiplier. A trade discount debit of 5.00 becomes -5.00.
                             If (getSOPRLJCSequenceFromGPDistributionType(nDistributions.GPDistributionRecord.DISTTYPE) = TalrotoSequenceTypes.PMTradeDiscount) OrElse _
                             (getSOPRLJCSequenceFromGPDistributionType(nDistributions.GPDistributionRecord.DISTTYPE) = TalrotoSequenceTypes.PMTax) Then
-                                QuantityMultiplier = -1
+                                AmountMultiplier = -1
                             End If
                             With TALROTOLine
                                 .VCHRNMBR = Keymaster.VCHRNMBR.Trim
@@ -1067,14 +1067,14 @@ Namespace deferrals
                                 'Sequence Number is [PP_Sequencer] for deferrals OR [SEQNUMBR] for GP distributions
                                 If gpline.GetType Is GetType(DefWorkTable) Then
                                     .DSTSQNUM = gpline.PP_Sequencer
-                                    .AMNTOPST = gpline.TRXAMNT * QuantityMultiplier
+                                    .AMNTOPST = gpline.TRXAMNT * AmountMultiplier
                                     .ACTINDX = nDistributions.DeferalDistHeaderRecord.ACTINDX
                                     .GLPOSTDT = gpline.GLPOSTDT
                                 Else
                                     .DSTSQNUM = gpline.SEQNUMBR
                                     ' Debits pass through and credits are negated before the sign
                                     ' multiplier; a credit of 25.00 becomes -25.00.
-                                    .AMNTOPST = IIf(gpline.DEBITAMT <> 0, gpline.DEBITAMT, -1 * gpline.CRDTAMNT) * QuantityMultiplier
+                                    .AMNTOPST = IIf(gpline.DEBITAMT <> 0, gpline.DEBITAMT, -1 * gpline.CRDTAMNT) * AmountMultiplier
                                     .ACTINDX = gpline.ACTINDX
                                     .GLPOSTDT = New Date(1900, 1, 1)
                                     .OverRideGLPostDate = 0
