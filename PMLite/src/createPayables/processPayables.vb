@@ -250,8 +250,8 @@ Class processPayables
         ' and moveWIPtoHistory tests it on PSTGSTUS.
         BitClear(nWipRecord.Account_Index_Array_14, 6)
 
-        BitSet(nWipRecord.PSTGSTUS, 2)
-        BitSet(nWipRecord.Account_Index_Array_14, 2)
+        BitSet(nWipRecord.PSTGSTUS, PostingStatus.Payables)
+        BitSet(nWipRecord.Account_Index_Array_14, PostingStatus.Payables)
 
         With nKeysRecord
             .BatchNumber = nWipRecord.BACHNUMB.Trim
@@ -282,19 +282,19 @@ Class processPayables
 
         isWipReadyToRemove = True
         If wip.Send_to_Payables _
-        AndAlso (BitTest(wip.PSTGSTUS, 2) = False Or BitTest(wip.Account_Index_Array_14, 2) = False) Then
+        AndAlso (BitTest(wip.PSTGSTUS, PostingStatus.Payables) = False Or BitTest(wip.Account_Index_Array_14, PostingStatus.Payables) = False) Then
             isWipReadyToRemove = False
         ElseIf wip.Send_to_Payroll _
-        AndAlso (BitTest(wip.PSTGSTUS, 3) = False Or BitTest(wip.Account_Index_Array_14, 3) = False) Then
+        AndAlso (BitTest(wip.PSTGSTUS, PostingStatus.PayRoll) = False Or BitTest(wip.Account_Index_Array_14, PostingStatus.PayRoll) = False) Then
             isWipReadyToRemove = False
         ElseIf wip.Send_to_Receivables _
-        AndAlso (BitTest(wip.PSTGSTUS, 1) = False Or BitTest(wip.Account_Index_Array_14, 1) = False) Then
+        AndAlso (BitTest(wip.PSTGSTUS, PostingStatus.Receivables) = False Or BitTest(wip.Account_Index_Array_14, PostingStatus.Receivables) = False) Then
             isWipReadyToRemove = False
-        ElseIf wip.Billing_Type = 3 AndAlso (BitTest(wip.PSTGSTUS, 4) = False Or BitTest(wip.Account_Index_Array_14, 4) = False) Then
+        ElseIf wip.Billing_Type = SOLRONORBillingType.Client_Trust_Funded AndAlso (BitTest(wip.PSTGSTUS, PostingStatus.Client_Trust_Funded) = False Or BitTest(wip.Account_Index_Array_14, PostingStatus.Client_Trust_Funded) = False) Then
             isWipReadyToRemove = False
-        ElseIf wip.Billing_Type = 5 AndAlso (BitTest(wip.PSTGSTUS, 1) = False Or BitTest(wip.Account_Index_Array_14, 1) = False) Then
+        ElseIf wip.Billing_Type = SOLRONORBillingType.Dep_Lst_Cli_Pay AndAlso (BitTest(wip.PSTGSTUS, PostingStatus.Receivables) = False Or BitTest(wip.Account_Index_Array_14, PostingStatus.Receivables) = False) Then
             isWipReadyToRemove = False
-        ElseIf wip.Send_to_Payables = False AndAlso wip.Send_to_Receivables = 0 AndAlso wip.Send_to_Payroll = 0 Then
+        ElseIf wip.Send_to_Payables = False AndAlso wip.Send_to_Receivables = PostingStatus.NoSend AndAlso wip.Send_to_Payroll = PostingStatus.NoSend Then
             isWipReadyToRemove = True
         End If
     End Function
@@ -354,7 +354,7 @@ Class processPayables
             ' populateDistributionRecords. The data context returns the same tracked WIP objects
             ' here, so the bit is already visible. Only these lines reach billing history, but
             ' every line gets a voucher detail and loses its staging rows.
-            If BitTest(details.PSTGSTUS, 2) Then
+            If BitTest(details.PSTGSTUS, PostingStatus.Payables) Then
 
                 billingHist = (From h In CompanyDataContext.SOLRONOR_BillingHists Where h.LNITMSEQ = details.LNITMSEQ _
                                     And h.Case_Number = details.Case_Number).Select(Function(h) h)
@@ -452,7 +452,7 @@ Class processPayables
             .ACTINDX = nWipRecord.Account_Index_Array_4
             .AMNTOPST = Math.Round(CType(nWipRecord.UNITCOST * nWipRecord.UNTSTOPY, Decimal), 2, MidpointRounding.AwayFromZero)
             .QUANTITY = nWipRecord.UNTSTOPY
-            .SEQNUMBR = 9005
+            .SEQNUMBR = TalrotoSequenceTypes.PMPurchase
         End With
 
         CompanyDataContext.TALROTO_Voucher_DTLs.InsertOnSubmit(talrotoVoucherDetail)

@@ -292,14 +292,14 @@ Namespace deferrals
                             ' These flags stay set on the passed transaction, which is shared
                             ' across every distribution of the voucher. validateData runs once for
                             ' each row written.
-                            .ValidateItems(10).Exists = True
-                            .ValidateItems(19).Exists = True
-                            .ValidateItems(9).Required = True
-                            .ValidateItems(11).Exists = True
-                            .ValidateItems(12).Exists = True
-                            .ValidateItems(3).NotZero = True
-                            .ValidateItems(1).NotZero = True
-                            .ValidateItems(2).NotZero = True
+                            .ValidateItems(TALROTOTransaction.Fields.Case_Number).Exists = True
+                            .ValidateItems(TALROTOTransaction.Fields.ACTINDX).Exists = True
+                            .ValidateItems(TALROTOTransaction.Fields.VNDDOCNM).Required = True
+                            .ValidateItems(TALROTOTransaction.Fields.Task_Code).Exists = True
+                            .ValidateItems(TALROTOTransaction.Fields.Project_Component).Exists = True
+                            .ValidateItems(TALROTOTransaction.Fields.Billing_Type).NotZero = True
+                            .ValidateItems(TALROTOTransaction.Fields.CNTRLTYP).NotZero = True
+                            .ValidateItems(TALROTOTransaction.Fields.CALLEDBY).NotZero = True
                         End With
                         Dim TALROTOValErrs As TALROTOTransactionValidateArgsExceptions  'Validate items returns type TALROTOTransactionValidateArgsExceptions
                         TALROTOValErrs = nTALROTOTrxClass.validateData()
@@ -679,7 +679,7 @@ Namespace deferrals
                                                 .DSCRIPTN = SopItems.ITEMDESC.Substring(0, 30)
                                                 .QUANTITY = SopItems.QUANTITY
                                                 .Billing_Code = SopItems.ITEMNMBR.Substring(0, 30)
-                                                .Billing_Type = 2
+                                                .Billing_Type = BillingTypes.Materials
                                                 .AMNTOPST = SopItems.XTNDPRCE
                                                 .NONINVEN = SopItems.NONINVEN
                                             End With
@@ -709,14 +709,14 @@ Namespace deferrals
                                     End If
                                     ' The line keys 9001 to 9004 are searched for existing trade
                                     ' discount, tax, freight and misc lines.
-                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9001) = True Then
-                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9001).SingleOrDefault
+                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMTradeDiscount) = True Then
+                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMTradeDiscount).SingleOrDefault
                                         With hdrlines
                                             .ACTINDX = AcctIndex
                                             .DSCRIPTN = "Trade Discount"
                                             .QUANTITY = 1
                                             .Billing_Code = String.Empty
-                                            .Billing_Type = 2
+                                            .Billing_Type = BillingTypes.Materials
                                             ' The trade discount posts as a reduction, so 5.00
                                             ' becomes -5.00. Tax, freight and misc amounts post
                                             ' unchanged.
@@ -743,14 +743,14 @@ Namespace deferrals
                                     If mdb.existsSOPDistribution(nTALROTO.VoucherNumber.Trim, CShort(nTALROTO.ControlType), GPSopDistributionsTypes.Taxes) Then
                                         AcctIndex = talrotoGetSOPDistributionAccount(nTALROTO.VoucherNumber.Trim, CShort(nTALROTO.ControlType), GPSopDistributionsTypes.Taxes, mdb)
                                     End If
-                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9002) = True Then
-                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9002).SingleOrDefault
+                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMTax) = True Then
+                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMTax).SingleOrDefault
                                         With hdrlines
                                             .ACTINDX = AcctIndex
                                             .DSCRIPTN = "Tax"
                                             .QUANTITY = 1
                                             .Billing_Code = String.Empty
-                                            .Billing_Type = 2
+                                            .Billing_Type = BillingTypes.Materials
                                             .AMNTOPST = nTALROTO.TaxAmount
                                             .NONINVEN = 0
                                         End With
@@ -774,14 +774,14 @@ Namespace deferrals
                                     If mdb.existsSOPDistribution(nTALROTO.VoucherNumber.Trim, CShort(nTALROTO.ControlType), GPSopDistributionsTypes.Freight) Then
                                         AcctIndex = talrotoGetSOPDistributionAccount(nTALROTO.VoucherNumber.Trim, CShort(nTALROTO.ControlType), GPSopDistributionsTypes.Freight, mdb)
                                     End If
-                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9003) = True Then
-                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9003).SingleOrDefault
+                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMFreight) = True Then
+                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMFreight).SingleOrDefault
                                         With hdrlines
                                             .ACTINDX = AcctIndex
                                             .DSCRIPTN = "Freight"
                                             .QUANTITY = 1
                                             .Billing_Code = String.Empty
-                                            .Billing_Type = 2
+                                            .Billing_Type = BillingTypes.Materials
                                             .AMNTOPST = nTALROTO.FreightAmount
                                             .NONINVEN = 0
                                         End With
@@ -803,14 +803,14 @@ Namespace deferrals
                                     If mdb.existsSOPDistribution(nTALROTO.VoucherNumber.Trim, CShort(nTALROTO.ControlType), GPSopDistributionsTypes.Misc) Then
                                         AcctIndex = talrotoGetSOPDistributionAccount(nTALROTO.VoucherNumber.Trim, CShort(nTALROTO.ControlType), GPSopDistributionsTypes.Misc, mdb)
                                     End If
-                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9004) = True Then
-                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, 9004).SingleOrDefault
+                                    If mdb.existsTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMMisc) = True Then
+                                        Dim hdrlines As TALROTO_Voucher_DTL = mdb.getTALROTOVoucherDetails(nTALROTO.VoucherNumber, nTALROTO.ControlType, TalrotoSequenceTypes.PMMisc).SingleOrDefault
                                         With hdrlines
                                             .ACTINDX = AcctIndex
                                             .DSCRIPTN = "Misc. Amount"
                                             .QUANTITY = 1
                                             .Billing_Code = String.Empty
-                                            .Billing_Type = 2
+                                            .Billing_Type = BillingTypes.Materials
                                             .AMNTOPST = nTALROTO.MiscAmount
                                             .NONINVEN = 0
                                         End With
@@ -904,13 +904,13 @@ Namespace deferrals
                 ConnClass.dbConnect(pdb)
                 If pdb.existsTALROTOHeader(nSopHeader.SOPNumber, nSopHeader.SopType) = False Then Throw New DataException("The TALROTO Header does not exist for voucher # " & nSopHeader.SOPNumber.Trim)
                 With nTALROTOTrxClass
-                    .ValidateItems(10).Exists = True
-                    .ValidateItems(19).Exists = True
-                    .ValidateItems(11).Exists = True
-                    .ValidateItems(12).Exists = True
-                    .ValidateItems(3).NotZero = True
-                    .ValidateItems(1).NotZero = True
-                    .ValidateItems(2).NotZero = True
+                    .ValidateItems(TALROTOTransaction.Fields.Case_Number).Exists = True
+                    .ValidateItems(TALROTOTransaction.Fields.ACTINDX).Exists = True
+                    .ValidateItems(TALROTOTransaction.Fields.Task_Code).Exists = True
+                    .ValidateItems(TALROTOTransaction.Fields.Project_Component).Exists = True
+                    .ValidateItems(TALROTOTransaction.Fields.Billing_Type).NotZero = True
+                    .ValidateItems(TALROTOTransaction.Fields.CNTRLTYP).NotZero = True
+                    .ValidateItems(TALROTOTransaction.Fields.CALLEDBY).NotZero = True
                 End With
                 Dim TALROTOValErrs As TALROTOTransactionValidateArgsExceptions  'Validate items returns type TALROTOTransactionValidateArgsExceptions
                 TALROTOValErrs = nTALROTOTrxClass.validateData()
