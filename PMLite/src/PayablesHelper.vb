@@ -521,7 +521,7 @@ Public Class PayablesHelper
             With fErr
                 .ErrMsg = ex.ErrMessage
                 .ErrorCategory = ex.ErrorCategory
-                .ErrNumber = CInt(ex.ErrNumber)
+                .ErrNumber = ex.ErrNumber
                 .GPAppendError(fErr, True)
             End With
 

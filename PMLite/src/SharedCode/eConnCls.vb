@@ -608,11 +608,11 @@ Friend Class eConnCls
                     End If
                 ' Fixed steps. 3 Jan plus 7 days gives 10 Jan, and the bi-weekly code below gives
                 ' 17 Jan from the same date.
-                Case 2 : Return CDate(nOldDate.AddDays(7))       ' Weekly
-                Case 3 : Return CDate(nOldDate.AddDays(14))      ' Bi-weekly
+                Case 2 : Return nOldDate.AddDays(7)       ' Weekly
+                Case 3 : Return nOldDate.AddDays(14)      ' Bi-weekly
                 ' Like the monthly case, this clamps the day. 30 Nov plus three months gives 28
                 ' Feb, or 29 Feb in a leap year.
-                Case 7 : Return CDate(nOldDate.AddMonths(3))     'Quarterly
+                Case 7 : Return nOldDate.AddMonths(3)     'Quarterly
                 Case 8
                     ' The day count may be negative, which moves the date backward. It is a Short,
                     ' so the furthest step is 32767 days. Leaving the optional argument at its
