@@ -52,7 +52,7 @@ Partial Friend Class CompanyDataDataContext
         If Me.existsTALROTOVoucherDetails(nDocumentNumber, nContrlType) Then
             ' DeleteOnSubmit only queues each deletion, and SubmitChanges sends them all at once.
             ' If SubmitChanges throws, its own transaction rolls every deletion back.
-            ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+            ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
             Using ts As New System.Transactions.TransactionScope(System.Transactions.TransactionScopeOption.Suppress)
                 For Each dtl In From ele In Me.TALROTO_Voucher_DTLs Where ele.VCHRNMBR = nDocumentNumber.Trim _
                                 And ele.CNTRLTYP = nContrlType

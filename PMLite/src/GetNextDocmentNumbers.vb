@@ -88,7 +88,7 @@ Friend Class GetNextDocmentNumbers
             ' set before the call.
             Dim nConnclass As TWO.Connection.Connection = CType(ConnInfo.ConnCls.Clone, TWO.Connection.Connection)
             Using nLinqDb As New CompanyDataDataContext
-                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
                 Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Suppress, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                     Try
                         nConnclass.dbConnect(nLinqDb)
@@ -119,7 +119,7 @@ Friend Class GetNextDocmentNumbers
             ' only fails when this line runs.
             Dim nConnclass As Object = ConnInfo.ConnCls.Clone
             Using nLinqDb As New CompanyDataDataContext
-                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
                 Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Suppress, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                     Try
                         nConnclass.dbConnect(nLinqDb)

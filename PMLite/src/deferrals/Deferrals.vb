@@ -352,7 +352,7 @@ Namespace deferrals
 
                         ' Each insert commits in its own scope, so lines already written stay in
                         ' place if a later row fails.
-                        ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                        ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
                         Using ts As New System.Transactions.TransactionScope(TransactionScopeOption.Suppress)
                             pdb.TALROTO_Voucher_DTLs.InsertOnSubmit(TALROTOLine)
                             pdb.SubmitChanges()
@@ -1035,7 +1035,7 @@ Namespace deferrals
 
                                 ' Each line commits on its own, so an exception part way through
                                 ' keeps the lines already inserted.
-                                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
                                 Using ts As New System.Transactions.TransactionScope(TransactionScopeOption.Suppress)
                                     pdb.TALROTO_Voucher_DTLs.InsertOnSubmit(TALROTOLine)
                                     pdb.SubmitChanges()
@@ -1093,7 +1093,7 @@ Namespace deferrals
                                 .Original_Line_Sequence = nTALROTOTrxClass.Record.Original_Line_Sequence
                                 .CB_ShowVendorToggle = nTALROTOTrxClass.Record.CB_ShowVendorToggle
                             End With
-                            ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                            ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
                             Using ts As New System.Transactions.TransactionScope(TransactionScopeOption.Suppress)
                                 pdb.TALROTO_Voucher_DTLs.InsertOnSubmit(TALROTOLine)
                                 pdb.SubmitChanges()
@@ -1257,7 +1257,7 @@ Namespace deferrals
                     Using CompanyDB
                         ConnClass.dbConnect(CompanyDB)
                         'destroy all the current sop sales distributions
-                        ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in (mono/mono#16440).
+                        ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
                         Using scopeTrxRecreateDist As New Transactions.TransactionScope(TransactionScopeOption.Suppress)
                             Dim sophdrnfo As SOPHeaderFields = New SOPHeaderFields With {.SOPNumber = nSopNumber.Trim, .SopType = nSopType}
                             If destroySOPCurrentDistributions(sophdrnfo, GPSopDistributionsTypes.Sales) Then
