@@ -118,14 +118,7 @@ namespace TWO.ErrHandler.BAL
                 WriteLog(myErr);
                 return string.Empty;
             }
-            catch (DirectoryNotFoundException)
-            {
-                ErrHelper.Init(myErr.ErrLogLocation);
-                HandleError(ref myErr);
-                WriteLog(myErr);
-                return string.Empty;
-            }
-            catch (FileNotFoundException)
+            catch (Exception e) when (e is FileNotFoundException || e is DirectoryNotFoundException)
             {//Try to recreate file.... are we getting paranoid?
                 try
                 {
@@ -167,16 +160,7 @@ namespace TWO.ErrHandler.BAL
                 WriteLog(myErr);
                 return string.Empty;
             }
-            catch (DirectoryNotFoundException)
-            {
-                ErrHelper.Init(myErr.ErrLogLocation);
-                MyXmlCreateXmlIfXmlIsNull(ref myErr);
-                if (handleError)
-                    HandleError(ref myErr);
-                WriteLog(myErr);
-                return string.Empty;
-            }
-            catch (FileNotFoundException)
+            catch (Exception e) when (e is FileNotFoundException || e is DirectoryNotFoundException)
             {
                 try
                 {
