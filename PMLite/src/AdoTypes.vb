@@ -173,7 +173,7 @@ Friend Class DefWorkTable
         End Set
     End Property
 
-    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_GLPOSTDT", DbType:="DateTime NOT NULL", IsPrimaryKey:=True, IsDbGenerated:=True)> _
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_GLPOSTDT", DbType:="DateTime NOT NULL", IsPrimaryKey:=True)> _
          Public Property GLPOSTDT() As Date
         Get
             Return Me._GLPOSTDT
