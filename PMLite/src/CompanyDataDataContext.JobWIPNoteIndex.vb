@@ -74,19 +74,15 @@ Partial Class CompanyDataDataContext
             ' connected to.
             interIdParam.Value = Connection.Database.Trim
             getNoteIndex.Parameters.Add(interIdParam)
-            getNoteIndex.CommandText = "SELECT NOTEINDX FROM DYNAMICS.dbo.SY01500 WHERE INTERID = @INTERID"
+            getNoteIndex.CommandText = "UPDATE DYNAMICS.dbo.SY01500 SET NOTEINDX = NOTEINDX + 1 OUTPUT DELETED.NOTEINDX WHERE INTERID = @INTERID"
 
             If getNoteIndex.Connection.State = ConnectionState.Closed Then
                 getNoteIndex.Connection.Open()
             End If
-            ' Reads the counter before incrementing it, so the caller gets the stored value and
-            ' the table is left one higher. A stored 500 returns 500 and leaves 501.
+            ' Increments the counter and returns its value from before the increment in one
+            ' statement, so the caller gets the stored value and the table is left one higher.
+            ' A stored 500 returns 500 and leaves 501.
             Dim noteIndex = getNoteIndex.ExecuteScalar
-            getNoteIndex.CommandText = "UPDATE DYNAMICS.dbo.SY01500 SET NOTEINDX = NOTEINDX + 1 FROM DYNAMICS.dbo.SY01500 WHERE INTERID = @INTERID"
-            If getNoteIndex.Connection.State = ConnectionState.Closed Then
-                getNoteIndex.Connection.Open()
-            End If
-            getNoteIndex.ExecuteNonQuery()
             Return CInt(noteIndex)
         Catch nullEx As NullReferenceException
             'return 0 if there is no data in the table.
