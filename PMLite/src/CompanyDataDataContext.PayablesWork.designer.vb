@@ -83,7 +83,7 @@ Partial Class CompanyDataDataContext
                         Where l.BACHNUMB = nBatchNumber.Trim _
                         And l.VENDORID = nVendorID.Trim _
                         Select l.INVCNMBR
-                nInvoiceNumber = results.SingleOrDefault
+                nInvoiceNumber = results.FirstOrDefault
             Else
                 Dim results = From l In SOLRONOR_Payables_HDR_WORKs _
                         Where l.BACHNUMB = nBatchNumber.Trim _
