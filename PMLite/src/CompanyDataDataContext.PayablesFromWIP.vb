@@ -114,7 +114,7 @@ Partial Friend Class CompanyDataDataContext
             Dim invoiceTotal As Decimal = (From l In Me.SOLRONOR_Payables_DTL_WORKs Join o In Me.SOLRONOR_WorkInProcess_OPENs On _
                                            New With {Key .Key0 = l.Case_Number, .Key1 = l.LNITMSEQ} Equals New With {Key .Key0 = o.Case_Number, .Key1 = o.LNITMSEQ} _
                                            Where l.BACHNUMB = nBatchNumber.Trim And l.INVCNMBR = nInvoiceNumber.Trim _
-                                           Select (o.UNITCOST * o.UNTSTOPY)).Sum
+                                           Select CType(o.UNITCOST * o.UNTSTOPY, Decimal?)).Sum.GetValueOrDefault()
 
 
             Return invoiceTotal
