@@ -91,7 +91,7 @@ Partial Friend Class CompanyDataDataContext
     Public Function getSOPLineItem(ByVal nSopNumber As String, ByVal nSopType As Short, _
                                    ByVal nLineSequence As Integer, ByVal nCompSequence As Integer) As IEnumerable(Of SOP10200)
         Try
-            If existsSOPLineItem(nSopNumber.Trim, nSopType) Then
+            If existsSOPLineItem(nSopNumber.Trim, nSopType, nLineSequence, nCompSequence) Then
                 Dim lSOPLineItems = From l In SOP10200s Where l.SOPNUMBE = nSopNumber.Trim And _
                                     l.SOPTYPE = nSopType And l.LNITMSEQ = nLineSequence And _
                                     l.CMPNTSEQ = nCompSequence Order By l.SOPNUMBE, l.SOPTYPE, l.LNITMSEQ, _
