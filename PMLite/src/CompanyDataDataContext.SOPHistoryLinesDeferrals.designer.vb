@@ -39,7 +39,7 @@ Partial Friend Class CompanyDataDataContext
     End Function
     Public Function getSOPHistLineItem(ByVal nSopNumber As String, ByVal nSopType As Short, ByVal nLineSequence As Integer, ByVal nCompSequence As Integer) As IEnumerable(Of SOP30300)
         Try
-            If existsSOPHistLineItem(nSopNumber.Trim, nSopType) Then
+            If existsSOPHistLineItem(nSopNumber.Trim, nSopType, nLineSequence, nCompSequence) Then
                 Return From l In SOP30300s
                        Where l.SOPNUMBE = nSopNumber.Trim _
                            And l.SOPTYPE = nSopType _
