@@ -211,11 +211,10 @@ Friend Class DefWorkHeader
     End Property
 
     ''' <summary>
-    ''' Because this column is marked IsDbGenerated, LINQ to SQL leaves it out of the INSERT and
-    ''' takes the value the database produces. A date set here before inserting is not what gets
-    ''' stored.
+    ''' LINQ to SQL includes this column in the INSERT, so the date set here before inserting is
+    ''' what gets stored.
     ''' </summary>
-    <Column(Storage:="_STRTNGDT", DbType:="DateTime NOT NULL", IsDbGenerated:=True)> _
+    <Column(Storage:="_STRTNGDT", DbType:="DateTime NOT NULL")> _
     Public Property STRTNGDT() As Date
         Get
             Return Me._STRTNGDT
@@ -233,10 +232,9 @@ Friend Class DefWorkHeader
     End Property
 
     ''' <summary>
-    ''' Same IsDbGenerated handling as STRTNGDT: on insert the database supplies this value, not
-    ''' the one set here.
+    ''' Same handling as STRTNGDT: on insert the value set here is the one stored.
     ''' </summary>
-    <Column(Storage:="_ENDINGDT", DbType:="DateTime NOT NULL", IsDbGenerated:=True)> _
+    <Column(Storage:="_ENDINGDT", DbType:="DateTime NOT NULL")> _
     Public Property ENDINGDT() As Date
         Get
             Return Me._ENDINGDT
