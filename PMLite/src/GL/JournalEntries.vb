@@ -141,7 +141,7 @@ Friend Class JournalEntries
                     ReDim myeConnectType.GLTransactionType(distinctDateBatchNumList.Count - 1)
 
                     For Each dateBatchItem As System.Collections.Generic.KeyValuePair(Of DateTime, String) In distinctDateBatchNumList
-                        Dim listOfAdewRecords = CompanyDataContext.getAdewIVTrxs(nPostingObj.BatchNumber, Convert.ToByte(True))
+                        Dim listOfAdewRecords = CompanyDataContext.getAdewIVTrxs(dateBatchItem.Value, Convert.ToByte(True))
                         Dim countOfAdewRecords As Integer = TWO.[Shared].Common.IsNull(Of Integer)(listOfAdewRecords.Count, 0)
                         Dim batchNumberStr As String = dateBatchItem.Value
                         Dim trxDate_ As Date = dateBatchItem.Key
