@@ -232,8 +232,7 @@ Namespace Helper
    '*********************************************************************
    Public Property LineItemSequence() As Long
       Get
-         ' CheckRequiredFields treats 0 as missing, and SetDefaultValues resets this to 0 whenever
-         ' JournalID is 0.
+         ' CheckRequiredFields treats 0 as missing, and SetDefaultValues keeps the current value.
          Return Me._lineitemseq
       End Get
       Set(ByVal value As Long)
@@ -429,14 +428,12 @@ Namespace Helper
          Me.CustomerNumber = TWO.Shared.Common.IsNull(Of String)(Me.CustomerNumber, String.Empty)
          Me.DocumentNumber = TWO.Shared.Common.IsNull(Of String)(Me.DocumentNumber, String.Empty)
          Me.EmployeeID = TWO.Shared.Common.IsNull(Of String)(Me.EmployeeID, String.Empty)
-         ' JournalID 0 drives the next three lines. With JournalID 0 and LineItemSequence 12, the
-         ' sequence becomes 0, RecordStatus becomes 0 and PaymentNumber becomes "0". A record then
-         ' fails CheckRequiredFields on the line sequence.
+         ' JournalID 0 drives RecordStatus below, which becomes 0. The line sequence and payment
+         ' number keep their values, with an empty payment number when none is set.
          Me.JournalID = CInt(IIf(Me.JournalID = 0, 0, Me.JournalID))
-         Me.LineItemSequence = CLng(IIf(Me.JournalID = 0, 0, Me.LineItemSequence))
-         ' IIf evaluates both branches, and CStr turns the integer 0 into the text "0", not an
-         ' empty string.
-         Me.PaymentNumber = CStr(IIf(Me.JournalID = 0, 0, Me.PaymentNumber))
+         Me.LineItemSequence = TWO.Shared.Common.IsNull(Of Long)(Me.LineItemSequence, 0)
+         ' The payment number defaults to an empty string when it is missing.
+         Me.PaymentNumber = TWO.Shared.Common.IsNull(Of String)(Me.PaymentNumber, String.Empty)
          Me.RecordStatus = CInt(IIf(Me.JournalID = 0, 0, Me.RecordStatus))
          Me.VendorID = TWO.Shared.Common.IsNull(Of String)(Me.VendorID, String.Empty)
          Me.WipStatus = TWO.Shared.Common.IsNull(Of Integer)(Me.WipStatus, 0)
