@@ -1119,7 +1119,7 @@ Friend Class SOLRONOR_Payables_DTL_WORK
                         = false) Then
                 Me.SendPropertyChanging()
                 Me._ERROR = value
-                Me.SendPropertyChanged("[ERROR]")
+                Me.SendPropertyChanged("ERROR")
             End If
 
         End Set
