@@ -345,10 +345,14 @@ Imports PMLite.myTypes
                 ' opened just above.
                 deferralClass.CompanyDataContext = ctx
                 deferralClass.ConnClass = ConnCls.Clone
-                Dim numRecords As Integer = deferralClass.recreateTALROTODistributions(oPayablesVoucher _
+                Dim numRecords As Integer
+                Try
+                    numRecords = deferralClass.recreateTALROTODistributions(oPayablesVoucher _
                                                                , oTALROTOTransaction)
-                ' Disposal here is on the success path only; an exception skips it.
-                deferralClass.Dispose()
+                Finally
+                    ' Disposal runs whether the call succeeds or throws.
+                    deferralClass.Dispose()
+                End Try
                 deferralClass = Nothing
                 ctx.Connection.Close()
                 ' Success is reported by throwing dravonixErr with ErrNumber 0. The count is carried
@@ -432,9 +436,13 @@ Imports PMLite.myTypes
                 deferralClass = New deferrals.Deferrals(DeferralProductInstalled)
                 deferralClass.CompanyDataContext = ctx
                 deferralClass.ConnClass = ConnCls.Clone
-                Dim numRecords As Integer = deferralClass.createDistributions(oPayablesVoucher _
+                Dim numRecords As Integer
+                Try
+                    numRecords = deferralClass.createDistributions(oPayablesVoucher _
                                                                , oTALROTOTransaction)
-                deferralClass.Dispose()
+                Finally
+                    deferralClass.Dispose()
+                End Try
                 deferralClass = Nothing
                 ctx.Connection.Close()
                 ctx.Connection.Dispose()
@@ -809,9 +817,13 @@ Imports PMLite.myTypes
                 deferralClass = New deferrals.Deferrals(DeferralProductInstalled)
                 deferralClass.CompanyDataContext = ctx
                 deferralClass.ConnClass = ConnCls.Clone
-                Dim numRecords As Integer = deferralClass.createDistributions(oSOPHeader _
+                Dim numRecords As Integer
+                Try
+                    numRecords = deferralClass.createDistributions(oSOPHeader _
                                                                , oTALROTOTransaction)
-                deferralClass.Dispose()
+                Finally
+                    deferralClass.Dispose()
+                End Try
                 deferralClass = Nothing
                 ctx.Connection.Close()
                 ctx.Connection.Dispose()
