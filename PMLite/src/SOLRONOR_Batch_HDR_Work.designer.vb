@@ -77,7 +77,7 @@ Friend Class SOLRONOR_Batch_HDR_Work
                         = false) Then
                 Me.SendPropertyChanging
                 Me._ERROR = value
-                Me.SendPropertyChanged("[ERROR]")
+                Me.SendPropertyChanged("ERROR")
             End If
         End Set
     End Property
