@@ -10,6 +10,7 @@ Partial Public Class SopEconnect
 
     Private Const SEQUENCE_NUMBER As Integer = 16384
     Private _db As New CompanyDataDataContext
+    Private _ownsDb As Boolean = True
     Private _connectionclass As TWO.Connection.Connection
     Private _listofrljcdetail As New List(Of TALROTO_Voucher_DTL)
     Private _listofrljcheaders As New List(Of TALROTO_Voucher_HDR)
@@ -49,6 +50,7 @@ Partial Public Class SopEconnect
             Return _db
         End Get
         Set(ByVal value As CompanyDataDataContext)
+            _ownsDb = False
             _db = value
         End Set
     End Property
@@ -145,6 +147,10 @@ Partial Public Class SopEconnect
                                                   And h.SOPTYPE = batch.SOPTYPE
                                                   Select h).SingleOrDefault()
 
+                        If sopHdr Is Nothing Then
+                            Continue For
+                        End If
+
                         ' Both sides are trimmed so padded values still match, and either source
                         ' spelling is accepted. History rows join on line sequence and case number
                         ' together.
@@ -197,8 +203,12 @@ Partial Public Class SopEconnect
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
 
 
-        ' The lists are released only on the first call; disposedValue is set on every call.
+        ' The lists, and the data context this instance created, are released only on the first
+        ' call; disposedValue is set on every call.
         If Not Me.disposedValue Then
+            If disposing AndAlso _ownsDb AndAlso _db IsNot Nothing Then
+                _db.Dispose()
+            End If
             Me.ListOfRjlcHeaders = Nothing
             Me.ListofTalrotoDtl = Nothing
 

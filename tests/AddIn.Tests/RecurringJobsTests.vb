@@ -35,11 +35,13 @@ Public Class RecurringJobsTests
     End Sub
 
     <Fact>
-    Public Sub P12_BuildSOPRecurringTrxs_PostedBatchPasses_EmptyBatchRaisesNoInvoicesFound()
+    Public Sub P12_BuildSOPRecurringTrxs_PostedBatchPasses_VoidedEntryPassedOver_EmptyBatchRaisesNoInvoicesFound()
         Sql("DELETE FROM TWO_Recurring_Batch_TEMP WHERE BACHNUMB = 'P12T-BATCH'")
-        Sql("DELETE FROM SOP30200 WHERE SOPNUMBE = 'P12T-INV'")
+        Sql("DELETE FROM SOP30200 WHERE SOPNUMBE IN ('P12T-INV', 'P12T-VOID')")
         Sql("INSERT INTO TWO_Recurring_Batch_TEMP VALUES ('P12T-BATCH', 'Sales Entry', 3, 'P12T-INV', 3, 30, 0, 'STDINV')")
         Sql("INSERT INTO SOP30200 VALUES (3, 'P12T-INV', 'P12T-BATCH', 'Sales Entry', 0, 'SLSTE0001', 'CUST001', '2024-01-31')")
+        Sql("INSERT INTO TWO_Recurring_Batch_TEMP VALUES ('P12T-BATCH', 'Sales Entry', 3, 'P12T-VOID', 3, 30, 0, 'STDINV')")
+        Sql("INSERT INTO SOP30200 VALUES (3, 'P12T-VOID', 'P12T-BATCH', 'Sales Entry', 1, 'SLSTE0001', 'CUST001', '2024-01-31')")
         Dim sop As New SopEconnect With {.ConnClass = HostConnection()}
         Dim err As New TWO.ErrHandler.ErrHandler()
 
