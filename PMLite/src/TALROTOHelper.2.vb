@@ -529,7 +529,7 @@ Public Class TALROTOHelper
                     ' SingleOrDefault throws when more than one row matches; that lands in Catch
                     ' and sets LastDBError to 9.
                     cloneProperties(entryDetailsQuery.SingleOrDefault, TALROTORecord)
-                    CopyToBuffer()
+                    CopyFromBuffer()
                     LastDBError = 0 ' No error
                 Else
                     ' No row matched the keys; TALROTORecord and the properties are left as they
