@@ -131,7 +131,7 @@ Partial Public Class TALROTOHelper
                     ' SingleOrDefault throws when the keys match more than one row. The Catch
                     ' below then sets LastDBError to 9 and rethrows.
                     sharedobjects.cloneProperties(myRecord.SingleOrDefault(), TALROTORecord)
-                    CopyToBuffer()
+                    CopyFromBuffer()
                     Me.LastDBError = 0
                 Else
                     ' 18 means no row matched the keys. 0 means success, and 9 means an exception
