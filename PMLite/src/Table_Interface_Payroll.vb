@@ -103,7 +103,7 @@ Public Property [ERROR]() As Short
                         = False) Then
                 Me.SendPropertyChanging()
                 Me._ERROR = value
-                Me.SendPropertyChanged("[ERROR]")
+                Me.SendPropertyChanged("ERROR")
             End If
         End Set
     End Property
@@ -290,7 +290,7 @@ Public Property [ERROR]() As Short
                         = False) Then
                 Me.SendPropertyChanging()
                 Me._ERROR = value
-                Me.SendPropertyChanged("[ERROR]")
+                Me.SendPropertyChanged("ERROR")
             End If
         End Set
     End Property
@@ -442,7 +442,7 @@ Public Property [ERROR]() As Short
                         = False) Then
                 Me.SendPropertyChanging()
                 Me._ERROR = value
-                Me.SendPropertyChanged("[ERROR]")
+                Me.SendPropertyChanged("ERROR")
             End If
         End Set
     End Property
