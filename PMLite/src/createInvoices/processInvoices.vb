@@ -33,10 +33,12 @@ Friend Class processInvoices
                                          ByRef nMyErrCls As ErrHandler, _
                                          ByVal nCalledBy As myTypes.CalledByTypes, _
                                          ByVal nDestroyExisting As Boolean)
+        Dim PopTransfers As PMDeferralHelper = Nothing
+        Dim clsDeferrals As deferrals.Deferrals = Nothing
         Try
 
-            Dim PopTransfers As New PMDeferralHelper() With {.ConnCls = ConnCls.Clone}
-            Dim clsDeferrals As New deferrals.Deferrals(False) With {.ConnClass = ConnCls.Clone}
+            PopTransfers = New PMDeferralHelper() With {.ConnCls = ConnCls.Clone}
+            clsDeferrals = New deferrals.Deferrals(False) With {.ConnClass = ConnCls.Clone}
 
             ' Each record gets its own connection and data context, and every insert is submitted
             ' at once. Records written before a later failure stay committed.
@@ -141,15 +143,13 @@ Friend Class processInvoices
                                     End If
                                 End If
                             Else
-                                Throw New ApplicationException(PopTransfers.VoucherNumber.Trim & " was not found in the sop work table.")
+                                Throw New ApplicationException(SopRecord.SopNumber.Trim & " was not found in the sop work table.")
                             End If
 
                         _CompanyDataContext.Connection.Close()
                         End Using
                     End Using
 
-
-                    clsDeferrals.Dispose()
 
                 Catch ex As Exception
                     ' The outer handler catches this rethrow as well, so the caller ends up with
@@ -160,17 +160,13 @@ Friend Class processInvoices
                 End Try
             Next
 
-            PopTransfers.Dispose()
-
-            PopTransfers.Dispose()
-
-
-
-
         Catch ex As Exception
             nMyErrCls.ErrNumber = 99
             nMyErrCls.ErrMsg = ex.Message
             Throw ex
+        Finally
+            If PopTransfers IsNot Nothing Then PopTransfers.Dispose()
+            If clsDeferrals IsNot Nothing Then clsDeferrals.Dispose()
         End Try
 
 
@@ -209,8 +205,8 @@ Friend Class processInvoices
                         AndAlso dtl.INVCNMBR = nWorkHdrRecord.INVCNMBR
                         Select dtl)
 
-        ' The delete is queued only when no header with this batch and invoice number is found.
-        If IVCHDRs.Count = 0 Then
+        ' The delete is queued only when a header with this batch and invoice number is found.
+        If IVCHDRs.Count > 0 Then
             ' Only queued; nothing is removed until the caller submits changes on
             ' CompanyDataContext.
             CompanyDataContext.SOLRONOR_Invoice_HDR_WORKs.DeleteOnSubmit(nWorkHdrRecord)
