@@ -490,9 +490,9 @@ Class processPayables
             With debitDistributionRcd
                 .ACTINDX = wipRecordofIteration.Account_Index_Array_4
                 .DISTTYPE = 6
-                ' Math.Round without a mode rounds half to even, so 2.345 gives 2.34. The credit
-                ' total and the voucher detail amount round away from zero and give 2.35.
-                .DEBITAMT = Math.Round(CType(wipRecordofIteration.UNITCOST * wipRecordofIteration.UNTSTOPY, Decimal), 2)
+                ' Rounds away from zero, so 2.345 gives 2.35, the same as the credit total and the
+                ' voucher detail amount.
+                .DEBITAMT = Math.Round(CType(wipRecordofIteration.UNITCOST * wipRecordofIteration.UNTSTOPY, Decimal), 2, MidpointRounding.AwayFromZero)
                 .VCHRNMBR = nGPTrxRecord.VCHNUMWK
                 .VENDORID = nGPTrxRecord.VENDORID
                 .DOCTYPE = nGPTrxRecord.DOCTYPE
