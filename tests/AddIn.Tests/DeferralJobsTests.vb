@@ -46,7 +46,8 @@ Public Class DeferralJobsTests
 
     Private Shared Function Helper(doc As String, type As Integer, deferrals As Boolean) As PMDeferralHelper
         Return New PMDeferralHelper With {.ConnCls = HostConnection(), .VoucherNumber = doc, .ControlType = type, .ProjectNumber = "P10TCASE",
-            .VendorDocNumber = "P10TINV", .TaskCode = "P10TTASK", .ComponenentCode = "P10TCOMP", .DeferralProductInstalled = deferrals}
+            .VendorDocNumber = "P10TINV", .TaskCode = "P10TTASK", .ComponenentCode = "P10TCOMP", .DeferralProductInstalled = deferrals,
+            .BillingType = BillingTypes.Materials, .CalledBy = If(type = 1, CalledByTypes.PayablesInquiry, CalledByTypes.SalesOrderProcessing)}
     End Function
 
     <Fact>
@@ -57,6 +58,14 @@ Public Class DeferralJobsTests
         PutRow("PM10100", "VCHRNMBR", "P10TPM6", "DSTSQNUM", 49152, "DISTTYPE", 2, "CRDTAMNT", 108D, "DSTINDX", 103)   ' payables: left out
         Dim h = Helper("P10TPM6", 1, False)
         h.ConnCls.Init()
+        h.ProjectNumber = "P10TNONE"   ' no such project, and no billing type: refused, nothing written
+        h.BillingType = 0
+        Dim refused = h.createTalrotoDistributions().ErrMsg
+        Assert.Contains("Billing_Type is zero", refused)
+        Assert.Contains("The Case_Number does not exist in the data.", refused)
+        Assert.Empty(Lines("P10TPM6"))
+        h.ProjectNumber = "P10TCASE"
+        h.BillingType = BillingTypes.Materials
         Assert.Equal("2 records created.", h.createTalrotoDistributions().ErrMsg)
         Assert.Equal({"9005 16384 100 101 0 1900-01-01", "9002 32768 8 102 0 1900-01-01"}, Lines("P10TPM6"))
         Dim again = h.createTalrotoDistributions()

@@ -84,7 +84,7 @@ Friend Class TALROTOTransaction
                             ' Only these exact types are checked. A nullable property type matches
                             ' no case and passes unchecked.
                             Case GetType(Decimal), GetType(Integer), GetType(Long), GetType(Int32), GetType(Int16), GetType(Int64)
-                                If Not IsNumeric(pi.GetValue(nRecord, Nothing)) Then Throw New ArgumentException(nfield.ToString & " is not a valid number.  ", nfield.ToString)
+                                If Convert.ToDecimal(pi.GetValue(nRecord, Nothing)) = 0 Then Throw New ArgumentException(nfield.ToString & " is zero.  ", nfield.ToString)
                         End Select
                     Catch ex As ArgumentException
                         With nArgs
@@ -114,7 +114,7 @@ Friend Class TALROTOTransaction
                                 End If
                             Case GetType(DateTime), GetType(Boolean)
                             Case GetType(Decimal), GetType(Integer), GetType(Long), GetType(Int32), GetType(Int16), GetType(Int64)
-                                If Not IsNumeric(pi.GetValue(nRecord, Nothing)) Then
+                                If Convert.ToDecimal(pi.GetValue(nRecord, Nothing)) = 0 Then
                                     Throw New ArgumentException(nfield.ToString & " is a requried field.  ", nfield.ToString)
                                 End If
                         End Select
@@ -139,15 +139,15 @@ Friend Class TALROTOTransaction
                                 ' string passes on to the next step.
                                 If IsNothing(pi.GetValue(nRecord, Nothing)) Then Throw New ArgumentException(nfield.ToString & " is null.  ", nfield.ToString)
                         End Select
-                        ' A string field that is not also Required skips the lookup. In practice
-                        ' the existence check only runs for fields marked both Exists and
-                        ' Required.
+                        ' A string field that is not also Required skips the lookup when it
+                        ' is empty.
                         If Not Me.ValidateItems(CurrentFieldCount).Required Then
                             Select Case propType
                                 Case GetType(String)
-                                    String.IsNullOrEmpty(pi.GetValue(nRecord, Nothing))
-                                    CurrentFieldCount = CurrentFieldCount + 1
-                                    Continue For
+                                    If String.IsNullOrEmpty(pi.GetValue(nRecord, Nothing)) Then
+                                        CurrentFieldCount = CurrentFieldCount + 1
+                                        Continue For
+                                    End If
                             End Select
                         End If
                         Select Case nfield.ToString
@@ -231,9 +231,9 @@ Friend Class TALROTOTransaction
 
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
-            ' ConnCls is disposed without a check, so it must be assigned before Dispose. After
-            ' that it must not be used through any other reference.
-            Me.ConnCls.Dispose()
+            ' ConnCls is disposed only if it was assigned. After that it must not be used
+            ' through any other reference.
+            If Me.ConnCls IsNot Nothing Then Me.ConnCls.Dispose()
             _validateitems = Nothing
         End If
         Me.disposedValue = True

@@ -17,9 +17,8 @@ Friend Class Validations
         nconn.Init()
         Try
             Using nLinqDB As New CompanyDataDataContext(TWO.Authentication.Security.ConvertToUnsecureString(nconn.SecuredConnectionString))
-                ' ReadUncommitted lets the lookup see rows that other transactions have not
-                ' committed yet.
-                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Required, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
+                ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
+                Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Suppress, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                     nconn.dbConnect(nLinqDB)
                     Try
                         ' Any error here is swallowed and the function returns False, including a
