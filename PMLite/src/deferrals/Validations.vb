@@ -21,11 +21,11 @@ Friend Class Validations
                 Using scope As New Transactions.TransactionScope(Transactions.TransactionScopeOption.Suppress, New Transactions.TransactionOptions With {.IsolationLevel = Transactions.IsolationLevel.ReadUncommitted})
                     nconn.dbConnect(nLinqDB)
                     Try
-                        ' Any error here is swallowed and the function returns False, including a
-                        ' Nothing case number. A database failure therefore reads as "not found".
+                        ' Any error here, including a Nothing case number, is passed on to the caller.
+                        ' A database failure is therefore not read as "not found".
                         Return nLinqDB.existsCaseNumber(nCaseNumber.Trim)
                     Catch ex As Exception
-                        'do nothing
+                        Throw
                     Finally
                         nLinqDB.Connection.Close()
                         nLinqDB.Connection.Dispose()
