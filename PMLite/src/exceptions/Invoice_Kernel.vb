@@ -99,10 +99,13 @@ Partial Module SharedObjects
             Dim OutFile As FileStream = New FileStream(.XmlTempFile, FileMode.Create)
             Dim textWriter As XmlTextWriter = New XmlTextWriter(OutFile, New System.Text.UTF8Encoding())
 
-            .Serializer.Serialize(textWriter, .Econnect)
-            ' Closing the writer also closes the file stream. Without this, Load below would find
-            ' the file still open and not fully flushed.
-            textWriter.Close()
+            Try
+                .Serializer.Serialize(textWriter, .Econnect)
+            Finally
+                ' Closing the writer also closes the file stream. Without this, Load below would find
+                ' the file still open and not fully flushed.
+                textWriter.Close()
+            End Try
 
             'Used the XML doc concept to pass the XML String to the eConnect.
             'Loading the XML Doc from the eConnect which was created from the above serialization method
@@ -213,7 +216,7 @@ Partial Module SharedObjects
             If pField.Name.Trim = "CompanyDataContext" Then Continue For           'Don't clone a DB Connection instance, the passed object already has an instance of it
             Dim destPropInfo As System.Reflection.PropertyInfo = destObj.GetType().GetProperty(pField.Name.Trim)
             If Not IsNothing(destPropInfo) Then
-                pField.SetValue(destObj, pField.GetValue(srcObj, Nothing), Nothing)
+                destPropInfo.SetValue(destObj, pField.GetValue(srcObj, Nothing), Nothing)
             End If
         Next
     End Sub
@@ -239,7 +242,7 @@ Partial Module SharedObjects
             ' A key field that is already non-empty on the destination and differs from the source
             ' is kept. For example, with keyfields {"Case_Number"}, a destination holding "A" and
             ' a source holding "B" leave "A". An empty destination takes "B".
-            If Not IsNothing(keyfields) AndAlso keyfields.Contains(pField.Name.Trim) AndAlso Not String.IsNullOrEmpty(CStr(destPropInfo.GetValue(destObj, Nothing))) AndAlso Not Object.Equals(destPropInfo.GetValue(destObj, Nothing), pField.GetValue(srcObj, Nothing)) Then Continue For
+            If Not IsNothing(keyfields) AndAlso keyfields.Contains(pField.Name.Trim) AndAlso Not destPropInfo Is Nothing AndAlso Not String.IsNullOrEmpty(CStr(destPropInfo.GetValue(destObj, Nothing))) AndAlso Not Object.Equals(destPropInfo.GetValue(destObj, Nothing), pField.GetValue(srcObj, Nothing)) Then Continue For
             If Not destPropInfo Is Nothing Then
                 destPropInfo.SetValue(destObj, pField.GetValue(srcObj, Nothing), Nothing)
             End If
