@@ -1037,10 +1037,7 @@ Friend Class SOLRONOR_Payables_HDR_WORK
             If ((Me._ERROR = value) = False) Then
                 Me.SendPropertyChanging()
                 Me._ERROR = value
-                ' The name raised here is the literal text "[ERROR]", brackets included, not
-                ' "ERROR". A handler that filters PropertyChanged by property name must
-                ' compare against this exact string.
-                Me.SendPropertyChanged("[ERROR]")
+                Me.SendPropertyChanged("ERROR")
             End If
         End Set
     End Property
