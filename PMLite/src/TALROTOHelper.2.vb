@@ -696,9 +696,9 @@ Public Class TALROTOHelper
 
             ' Insert code to free unmanaged resources.
             TALROTORecord = Nothing
-            ' Runs whenever disposedValue is False, so ConnCls must be set before Dispose or this
-            ' throws. Clones share ConnCls, so disposing one clone disposes it for all of them.
-            ConnCls.Dispose()
+            ' Runs whenever disposedValue is False and ConnCls is set. Clones share ConnCls, so
+            ' disposing one clone disposes it for all of them.
+            If ConnCls IsNot Nothing Then ConnCls.Dispose()
         End If
 
         Me.disposedValue = True

@@ -798,7 +798,7 @@ Public Class TALROTOHelper
         ' Only the first call does any work; later calls just set the flag again.
         If Not Me.disposedValue Then
             Me.TALROTORecord = Nothing
-            Me.ConnCls.Dispose()
+            If Me.ConnCls IsNot Nothing Then Me.ConnCls.Dispose()
         End If
         Me.disposedValue = True
     End Sub

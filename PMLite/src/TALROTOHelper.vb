@@ -282,13 +282,13 @@ Partial Public Class TALROTOHelper
     Private disposedValue As Boolean
 
     ''' <summary>
-    ''' Disposes ConnCls, which this object does not create, so any clone or caller still holding it
-    ''' loses it too. ConnCls must be set, or this throws on the first Dispose.
+    ''' Disposes ConnCls, if set, which this object does not create, so any clone or caller still
+    ''' holding it loses it too.
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             Me.TALROTORecord = Nothing
-            ConnCls.Dispose()
+            If ConnCls IsNot Nothing Then ConnCls.Dispose()
         End If
         ' Set after the check, so a second Dispose call does nothing.
         Me.disposedValue = True
