@@ -259,7 +259,7 @@ Friend Class PM_Distribution_WORK
         End Set
     End Property
     
-    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_PSTGDATE", DbType:="DateTime NOT NULL", IsDbGenerated:=true)>  _
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_PSTGDATE", DbType:="DateTime NOT NULL")>  _
     Public Property PSTGDATE() As Date
         Get
             Return Me._PSTGDATE
@@ -448,7 +448,7 @@ Friend Class PM_Distribution_WORK
         End Set
     End Property
     
-    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_EXCHDATE", DbType:="DateTime NOT NULL", IsDbGenerated:=true)>  _
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_EXCHDATE", DbType:="DateTime NOT NULL")>  _
     Public Property EXCHDATE() As Date
         Get
             Return Me._EXCHDATE
@@ -463,7 +463,7 @@ Friend Class PM_Distribution_WORK
         End Set
     End Property
     
-    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TIME1", DbType:="DateTime NOT NULL", IsDbGenerated:=true)>  _
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TIME1", DbType:="DateTime NOT NULL")>  _
     Public Property TIME1() As Date
         Get
             Return Me._TIME1
