@@ -450,7 +450,7 @@ Class processPayables
             ' takes the position assigned by the caller.
             .LNITMSEQ = CType(nSequenceNumber, Integer)
             .ACTINDX = nWipRecord.Account_Index_Array_4
-            .AMNTOPST = Math.Round(CType(nWipRecord.UNITCOST * nWipRecord.UNTSTOPY, Decimal), 2, MidpointRounding.AwayFromZero)
+            .AMNTOPST = Math.Round(nWipRecord.UNITCOST * nWipRecord.UNTSTOPY, 2, MidpointRounding.AwayFromZero)
             .QUANTITY = nWipRecord.UNTSTOPY
             .SEQNUMBR = TalrotoSequenceTypes.PMPurchase
         End With
@@ -492,7 +492,7 @@ Class processPayables
                 .DISTTYPE = 6
                 ' Rounds away from zero, so 2.345 gives 2.35, the same as the credit total and the
                 ' voucher detail amount.
-                .DEBITAMT = Math.Round(CType(wipRecordofIteration.UNITCOST * wipRecordofIteration.UNTSTOPY, Decimal), 2, MidpointRounding.AwayFromZero)
+                .DEBITAMT = Math.Round(wipRecordofIteration.UNITCOST * wipRecordofIteration.UNTSTOPY, 2, MidpointRounding.AwayFromZero)
                 .VCHRNMBR = nGPTrxRecord.VCHNUMWK
                 .VENDORID = nGPTrxRecord.VENDORID
                 .DOCTYPE = nGPTrxRecord.DOCTYPE
