@@ -33,11 +33,9 @@ Friend Class processInvoices
                                          ByRef nMyErrCls As ErrHandler, _
                                          ByVal nCalledBy As myTypes.CalledByTypes, _
                                          ByVal nDestroyExisting As Boolean)
-        Dim PopTransfers As PMDeferralHelper = Nothing
         Dim clsDeferrals As deferrals.Deferrals = Nothing
         Try
 
-            PopTransfers = New PMDeferralHelper() With {.ConnCls = ConnCls.Clone}
             clsDeferrals = New deferrals.Deferrals(False) With {.ConnClass = ConnCls.Clone}
 
             ' Each record gets its own connection and data context, and every insert is submitted
@@ -165,7 +163,6 @@ Friend Class processInvoices
             nMyErrCls.ErrMsg = ex.Message
             Throw ex
         Finally
-            If PopTransfers IsNot Nothing Then PopTransfers.Dispose()
             If clsDeferrals IsNot Nothing Then clsDeferrals.Dispose()
         End Try
 
