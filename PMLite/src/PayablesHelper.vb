@@ -91,17 +91,17 @@ Public Class PayablesHelper
 
         fErr.GPInit()
 
-        Dim progThread As New ProgressForm.Progress
+        Dim progressForm As New ProgressForm.Progress
 
-        progThread.Message = "Processing Payables..."
+        progressForm.Message = "Processing Payables..."
 
         ' The progress window runs on its own background thread, so it stays responsive during the
         ' database work and cannot keep the process alive on its own.
-        Dim Progress1 As New Thread(AddressOf progThread.Progress)
+        Dim progressThread As New Thread(AddressOf progressForm.Progress)
 
-        Progress1.IsBackground = True
+        progressThread.IsBackground = True
 
-        Progress1.Start()
+        progressThread.Start()
 
         Try
 
@@ -542,7 +542,7 @@ Public Class PayablesHelper
 
             ' Closes the progress window on every exit, including the early returns from the catch
             ' blocks.
-            progThread.Quit()
+            progressForm.Quit()
 
         End Try
 
