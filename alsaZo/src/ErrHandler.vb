@@ -457,9 +457,9 @@ Public Class ErrHandler
                 MyNewXml = New XDocument(New XDeclaration("1.0", Nothing, Nothing))
 
 
-                Dim RootEName2 As New XElement(RootEName)
-                RootEName2.Add("")
-                MyNewXml.Add(RootEName2)
+                Dim rootElement As New XElement(RootEName)
+                rootElement.Add("")
+                MyNewXml.Add(rootElement)
 
                 Dim ErrElement As New XElement(EName)
                 ErrElement.Add( _
