@@ -336,7 +336,6 @@ Class processPayables
     Sub moveWIPtoHistory(ByVal nWorkHdrRecord As SOLRONOR_Payables_HDR_WORK, ByVal GPTrxRecord As Microsoft.Dynamics.GP.eConnect.Serialization.taPMTransactionInsert)
 
         Dim wipBilling As IQueryable(Of SOLRONOR_WorkInProcess_OPEN)
-        Dim x1 As SOLRONOR_WorkInProcess_OPEN
         Dim billingHist As IQueryable(Of SOLRONOR_BillingHist)
         Dim billingHistRecord As SOLRONOR_BillingHist
         Dim billingHistRcd As SOLRONOR_BillingHist
