@@ -24,15 +24,12 @@ Friend Class Validations
                         ' Any error here, including a Nothing case number, is passed on to the caller.
                         ' A database failure is therefore not read as "not found".
                         Return nLinqDB.existsCaseNumber(nCaseNumber.Trim)
-                    Catch ex As Exception
-                        Throw
                     Finally
                         nLinqDB.Connection.Close()
                         nLinqDB.Connection.Dispose()
                     End Try
                 End Using
             End Using
-            Return False
         Catch ex As Exception
             Throw ex
         Finally
