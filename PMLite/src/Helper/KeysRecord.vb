@@ -428,10 +428,9 @@ Namespace Helper
          Me.CustomerNumber = TWO.Shared.Common.IsNull(Of String)(Me.CustomerNumber, String.Empty)
          Me.DocumentNumber = TWO.Shared.Common.IsNull(Of String)(Me.DocumentNumber, String.Empty)
          Me.EmployeeID = TWO.Shared.Common.IsNull(Of String)(Me.EmployeeID, String.Empty)
-         ' JournalID 0 drives RecordStatus below, which becomes 0. The line sequence and payment
-         ' number keep their values, with an empty payment number when none is set.
+         ' JournalID 0 drives RecordStatus below, which becomes 0. The line sequence keeps its
+         ' value, and the payment number too, with an empty one when none is set.
          Me.JournalID = CInt(IIf(Me.JournalID = 0, 0, Me.JournalID))
-         Me.LineItemSequence = TWO.Shared.Common.IsNull(Of Long)(Me.LineItemSequence, 0)
          ' The payment number defaults to an empty string when it is missing.
          Me.PaymentNumber = TWO.Shared.Common.IsNull(Of String)(Me.PaymentNumber, String.Empty)
          Me.RecordStatus = CInt(IIf(Me.JournalID = 0, 0, Me.RecordStatus))
