@@ -103,6 +103,7 @@ Public Class DeferralJobsTests
     <Fact>
     Public Sub P8_AutoCreateAndRecreate_LinesAndTradeTaxFreightMisc()
         Seed("P10TSO8", 3, header:=False)
+        PutRow("SOP10200", "SOPTYPE", 3, "SOPNUMBE", "P10TSO8", "LNITMSEQ", 8192, "ITEMNMBR", "ITEM0", "SLSINDX", 400)   ' no quantity or price: passed over
         For l = 1 To 2
             PutRow("SOP10200", "SOPTYPE", 3, "SOPNUMBE", "P10TSO8", "LNITMSEQ", l * 16384, "ITEMNMBR", "ITEM" & l, "ITEMDESC", "Item " & l,
                    "SLSINDX", 400 + l, "XTNDPRCE", 50D * l, "QUANTITY", CDec(l))

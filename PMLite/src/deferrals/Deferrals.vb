@@ -1579,9 +1579,8 @@ Namespace deferrals
             Const METH_NAME As String = "PMLite.PayablesEnhancements.talrotoAutoCreateItems"
             'talrotoAutoCreateItems will get called from various procedure passing in all
             'the variables needed.
-            If nTALROTO.Quantity = 0 And nTALROTO.AmountToPost = 0 Then Throw New AbortedException(AbortedException.ErrorType.Okay)
-
             Try
+                If nTALROTO.Quantity = 0 And nTALROTO.AmountToPost = 0 Then Throw New AbortedException(AbortedException.ErrorType.Okay)
                 ' An existing line with the same document, control type, sequence and line
                 ' sequence is left unchanged, and Okay is returned.
                 If nDB.existsTALROTOVoucherDetails(nTALROTO.DocumentNumber.Trim, nTALROTO.ControlType, CInt(nTALROTO.TALROTOSequenceNumber), nTALROTO.LineSequence) Then
