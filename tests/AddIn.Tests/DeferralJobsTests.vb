@@ -85,6 +85,9 @@ Public Class DeferralJobsTests
     <Fact>
     Public Sub P7_CreatesSOPLinesFromSalesDistributions_WithAndWithoutDeferrals()
         Seed("P10TSO7", 3)
+        PutRow("SOP10102", "SOPTYPE", 3, "SOPNUMBE", "P10TSO7", "SEQNUMBR", 2, "DISTTYPE", 9, "ACTINDX", 302, "CRDTAMNT", 8D)
+        Assert.Equal("1 records created.", Helper("P10TSO7", 3, False).createSOPTalrotoDistributions().ErrMsg)   ' no lines: the tax alone
+        Seed("P10TSO7", 3)
         PutRow("SOP10200", "SOPTYPE", 3, "SOPNUMBE", "P10TSO7", "LNITMSEQ", 16384, "SLSINDX", 301, "XTNDPRCE", 100D, "QUANTITY", 4D, "DECPLQTY", 3)
         PutRow("SOP10102", "SOPTYPE", 3, "SOPNUMBE", "P10TSO7", "SEQNUMBR", 1, "DISTTYPE", 1, "ACTINDX", 301, "CRDTAMNT", 100D)
         PutRow("SOP10102", "SOPTYPE", 3, "SOPNUMBE", "P10TSO7", "SEQNUMBR", 2, "DISTTYPE", 9, "ACTINDX", 302, "CRDTAMNT", 8D)

@@ -1230,8 +1230,8 @@ Namespace deferrals
                                             Select New ListOfLineItems With {.AccountIndex = SLSINDX, .LineItemSequence = LNITMSEQ, .SalesAmount = Group.Sum(Function(g) g.XTNDPRCE), _
                                                .Quantity = Group.Sum(Function(g) g.QUANTITY)}
                     End If
-                    ' Nothing is returned when the document has no line rows.
-                    Return Nothing
+                    ' An empty list is returned when the document has no line rows.
+                    Return New List(Of ListOfLineItems)
                 End Using
             Catch ex As Exception
                 Throw ex
