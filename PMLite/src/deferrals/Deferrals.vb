@@ -1070,6 +1070,7 @@ Namespace deferrals
                                     .AMNTOPST = gpline.TRXAMNT * AmountMultiplier
                                     .ACTINDX = nDistributions.DeferalDistHeaderRecord.ACTINDX
                                     .GLPOSTDT = gpline.GLPOSTDT
+                                    .OverRideGLPostDate = 1
                                 Else
                                     .DSTSQNUM = gpline.SEQNUMBR
                                     ' Debits pass through and credits are negated before the sign
