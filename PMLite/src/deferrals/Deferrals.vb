@@ -1252,10 +1252,6 @@ Namespace deferrals
                 Dim CompanyDB As CompanyDataDataContext = CompanyDataContext
                 Using ConnClass As TWO.Connection.Connection = DirectCast(Me.ConnClass.Clone, TWO.Connection.Connection)
                     ConnClass.Init()
-                    ' This Using disposes the instance's shared context when it ends.
-                    ' CompanyDataContext has to be replaced before this object runs further
-                    ' queries.
-                    Using CompanyDB
                         ConnClass.dbConnect(CompanyDB)
                         'destroy all the current sop sales distributions
                         ' Suppress: Mono cannot finish a transaction that LINQ to SQL enlists in.
@@ -1283,7 +1279,6 @@ Namespace deferrals
                             scopeTrxRecreateDist.Complete()
                         End Using
                         CompanyDB.Connection.Close()
-                    End Using
                 End Using
                 Return True
             Catch ex As Exception
