@@ -57,6 +57,7 @@ Public Class PayablesHelper
                     'Return the generated number into the calling app
 
                     getNextTempNumber = .getNextPayableTempNumber(nBactchNumber.Trim()).Trim()
+                    .Connection.Close()
 
                 Catch ex As Exception
                     ' The connection is disposed before the error is rethrown as dravonixErr
