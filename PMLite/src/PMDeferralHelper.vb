@@ -625,9 +625,7 @@ Imports PMLite.myTypes
                     .Case_Number = ProjectNumber
                     .DSCRIPTN = Description
                     .QUANTITY = Quantity
-                    ' Unlike the other three builders, this assigns the Boolean property directly
-                    ' rather than 1/0.
-                    .CB_ShowVendorToggle = ShowVendorToggle
+                    .CB_ShowVendorToggle = If(ShowVendorToggle, 1, 0)
                     .Billing_Code = BillingCode
                     .Task_Code = TaskCode
                     .Project_Component = ComponenentCode
