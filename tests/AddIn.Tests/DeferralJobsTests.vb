@@ -98,11 +98,12 @@ Public Class DeferralJobsTests
 
         Sql("DELETE FROM dbo.TALROTO20000 WHERE VCHRNMBR = @p0", "P10TSO7")
         Deferral("P10TSO7", 2, 3, 1, 100D)
-        Deferral("P10TSO7", 2, 3, 2, 8D)
+        PutRow("SOP10102", "SOPTYPE", 3, "SOPNUMBE", "P10TSO7", "SEQNUMBR", 4, "DISTTYPE", 7, "ACTINDX", 304, "CRDTAMNT", 6D)
+        Deferral("P10TSO7", 2, 3, 4, 6D)
         h.DeferralProductInstalled = True
-        Assert.Equal("4 records created.", h.createSOPTalrotoDistributions().ErrMsg)
-        Assert.Equal({"16384 1 50 900 2 2024-01-28", "16384 1 50 900 2 2024-02-28", "9002 2 -4 900 1 2024-01-28", "9002 2 -4 900 1 2024-02-28"}, Lines("P10TSO7"))
-        Assert.Equal({"1", "1", "1", "1"}, Rows("SELECT OverRideGLPostDate FROM dbo.TALROTO20000 WHERE VCHRNMBR = @p0 ORDER BY LNITMSEQ", "P10TSO7"))   ' deferred: their own GL dates
+        Assert.Equal("5 records created.", h.createSOPTalrotoDistributions().ErrMsg)
+        Assert.Equal({"16384 1 50 900 2 2024-01-28", "16384 1 50 900 2 2024-02-28", "9002 2 8 302 1 1900-01-01", "9003 4 3 900 1 2024-01-28", "9003 4 3 900 1 2024-02-28"}, Lines("P10TSO7"))
+        Assert.Equal({"1", "1", "0", "1", "1"}, Rows("SELECT OverRideGLPostDate FROM dbo.TALROTO20000 WHERE VCHRNMBR = @p0 ORDER BY LNITMSEQ", "P10TSO7"))   ' deferred: their own GL dates
     End Sub
 
     <Fact>
